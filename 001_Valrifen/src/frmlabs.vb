@@ -1036,7 +1036,7 @@ Public Class frmlabs
     ''' name matches, the scan runs to the end of the file and returns its final labindex. With no
     ''' file it returns 0.
     ''' </summary>
-    Private Function fetch_labindexfor_labname(ByVal strlabname As String) As Integer
+    Friend Shared Function fetch_labindexfor_labname(ByVal strlabname As String) As Integer
         Dim tmplabind As Integer
         Dim fname As String = ""
         Dim linebuffer$

@@ -223,6 +223,7 @@ Public Class frmlabsimmain
             Dim iresult As MsgBoxResult
             iresult = MsgBox("New version of A+ Labsimulator is available.Do you want to update now?", MsgBoxStyle.YesNo, "Updates Available")
             If iresult = MsgBoxResult.Yes Then
+                Dim frmDownload As New frmdownload
                 frmDownload.url = Trim(DwLink)
                 frmDownload.ShowDialog()
                 Me.Hide()
@@ -232,8 +233,8 @@ Public Class frmlabsimmain
                     Exit Sub
 
                 End If
-                MsgBox("Closing the A+ Labsimulator for updation " & Modsavelabs.DownloadedFileLink, MsgBoxStyle.Information, "Closing Application")
-                System.Diagnostics.Process.Start(Trim(Modsavelabs.DownloadedFileLink))
+                MsgBox("Closing the A+ Labsimulator for updation " & modroutsim.DownloadedFileLink, MsgBoxStyle.Information, "Closing Application")
+                System.Diagnostics.Process.Start(Trim(modroutsim.DownloadedFileLink))
                 End
             End If
         Else

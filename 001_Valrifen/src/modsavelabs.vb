@@ -15,8 +15,6 @@ Module Modsavelabs
     ''' that profile's lab_conf row through fetch_profindex.
     ''' </summary>
     Public gstrlabprofile As String
-    Public DownloadedFileLink As String = ""
-    Public DwLink As String = ""
     Dim cmdsel As New OleDb.OleDbCommand
     ''' <summary>
     ''' Collects the backup tables between proctoadd_dataset calls and is emptied after each backup.
@@ -564,7 +562,7 @@ Module Modsavelabs
     ''' Looks up profind by profile name. When no row matches, profind stays 0 and callers then act
     ''' on rows with profind 0.
     ''' </summary>
-    Private Function fetch_profindex()
+    Public Function fetch_profindex()
         Dim cmdp As New OleDb.OleDbCommand("select * from lab_profconfig where profname=?", con)
         addtextparams(cmdp, gstrlabprofile)
         Dim rp As OleDb.OleDbDataReader = cmdp.ExecuteReader
@@ -2862,4 +2860,36 @@ Module Modsavelabs
 
     End Sub
 
+    ''' <summary>Sets lab_ind from labs-sim.txt for the lab named lab_name.</summary>
+    Public Sub fetchlabindexfromfile()
+        lab_ind = frmlabs.fetch_labindexfor_labname(Trim(lab_name))
+    End Sub
+    ''' <summary>
+    ''' Empties the device tables of every network lab and marks every waptypeques row unanswered;
+    ''' a lab's own answer file refills them when it loads.
+    ''' </summary>
+    Public Sub delete_wirelesstabledet()
+        For Each strtable As String In {"pcipv4prop", "pcwirelessconf", "accpoint_setup_autoconfdhcp", "accpoint_setup_staticip",
+                                        "accpoint_wireless", "dhcpserver_tbl", "accpoint_macfilter", "dhcp_userlogin"}
+            Call New OleDb.OleDbCommand("delete * from " & strtable, con).ExecuteNonQuery()
+        Next
+        Call New OleDb.OleDbCommand("update waptypeques set labsuccess = No , userans='UA'", con).ExecuteNonQuery()
+    End Sub
+    ''' <summary>Clears the user's answers of every control-panel lab.</summary>
+    Public Sub del_cptable_entry()
+        Call New OleDb.OleDbCommand("update labcpex_answers set labuseranswers='NA'", con).ExecuteNonQuery()
+    End Sub
+    ''' <summary>Clears the answers of every lab, by its type.</summary>
+    Public Sub delete_tableentry()
+        Dim cmd As New OleDb.OleDbCommand("select labind from labex_expln", con)
+        Dim reader As OleDb.OleDbDataReader = cmd.ExecuteReader
+        Dim labinds As New List(Of Integer)
+        While reader.Read()
+            labinds.Add(CInt(reader(0)))
+        End While
+        reader.Close()
+        For Each intlabind As Integer In labinds
+            delete_labtype_entries(intlabind)
+        Next
+    End Sub
 End Module

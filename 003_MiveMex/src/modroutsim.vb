@@ -21,9 +21,35 @@ Public Module modroutsim
     Public DownloadedFileLink As String = ""
     Public DwLink As String = ""
 
+    ' Valrifen's lab state: the lab loaded in the simulator (labs-sim.txt index, title, type)
+    ' and the section of the lab last clicked.
+    Public lab_ind As Integer
+    Public lab_name As String = ""
+    Public lab_type As String = ""
+    Public strparentnode As String = ""
+    ' Set while a lab window is loaded; the manual (frmlabs) is open; a lab is bookmarked.
+    Public frm_load_labs As Boolean
+    Public blnlabmanual As Boolean
+    Public strlabbookmark As String = ""
+    ' Set while a lab window shows the verified answers.
+    Public gblnverify As Boolean
+    ' Network labs: the device being configured, and the name and category of the clicked device.
+    Public deviceused As String = ""
+    Public devicename As String = ""
+    Public devicecat As String = ""
+    ' Drag-and-drop labels shared by Modsavelabs and the lab windows.
+    Public lbldragtype2ans() As Label
+    Public lbldragans() As Label
+    Public lblimgdragques() As Label
+
     ''' <summary>The folder of the programs and their data files.</summary>
     Public Function App_path() As String
         Return My.Application.Info.DirectoryPath
+    End Function
+
+    ''' <summary>Valrifen's working folder, where the lab manual is decrypted.</summary>
+    Public Function app_path1() As String
+        Return Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\labsimulatorforA+"
     End Function
 
     ''' <summary>Opens con on the database beside the programs.</summary>
