@@ -1,0 +1,589 @@
+-- labsim.sql: schema (and base seed) of labsim.mdb.
+-- The OleDb stand-in (stubs/OleDb) runs this plain SQLite script once, to create the
+-- database file when it is absent. Both programs use the database: MiveMex (002/003) and
+-- Valrifen (001).
+--
+-- Line references (file.vb:N) are to the first commit (da75aee).
+--
+-- Rules followed here:
+-- * Column ORDER matters: much code reads `select *` by ordinal. Ordinals are 0-based and
+--   noted per table as "ord n". Columns that are read only by name may sit anywhere.
+-- * Declared types: TEXT, INTEGER, REAL, BOOLEAN (Jet yes/no, stored as 0/1). The stand-in
+--   reports these through GetFieldType, configstr (MiveMex) quotes only System.String values,
+--   so netdgm_devcoords numeric columns must stay REAL.
+-- * Columns read into Boolean/String/Integer/Single without a DBNull check are
+--   NOT NULL DEFAULT <the sentinel the code uses>: 'UA' = unassigned/no file, 'NA' = no
+--   answer/none. The only nullable columns are those the code sets to Null itself or checks
+--   with IsDBNull.
+-- * Every INSERT in the code names its columns, so omitted columns take these defaults.
+-- * Tables used only by dead code are not created (lab_config, read only by
+--   frmlabs.check_viewlabenabled, which nothing calls).
+
+-- ========================================================================================
+-- Lab state (Valrifen)
+-- ========================================================================================
+
+-- labex_expln: one row per lab, the state used with no profile or "DefaultProfile".
+-- Read by frmlabs, frmviewandloadlab, frmlabsimmain, Modsavelabs, frmlabsimulator,
+-- FRMLABSIMULATOR1, frmflashcard, frmsendfeedback, frmuseraccountsettings.
+-- Ordinals read on `select *`:
+--   ord 0 labind     (frmlabs.vb:403, dead "continue previous lab")
+--   ord 1 labqus     lab title (frmsendfeedback.vb:23, fetch_labname, never called)
+--   ord 2 labtype    (modsavelabs.vb:945, live: delete_labtype_entries)
+--   ord 5 labbookmark  named destination in the manual (frmlabs.vb:404, dead)
+--   ord 9 lab_reset  (frmlabs.vb:2254, frmviewandloadlab.vb:373, live)
+-- labqus and labexpln are also selected by name (frmlabsimulator.3.vb:586: labqus = question
+-- text of DTM1 labs, labexpln = explanation, 'NA' = none).
+-- lab_conf_filename sits at ord 4 only to fill the slot (read by name everywhere), with it
+-- there, 10 columns put lab_reset at ord 9 without a spare column (the order in the notes had a
+-- spare at 4 and lab_conf_filename at 10, both satisfy the code).
+CREATE TABLE labex_expln (
+    labind            INTEGER NOT NULL,
+    labqus            TEXT    NOT NULL DEFAULT '',
+    labtype           TEXT    NOT NULL DEFAULT '',
+    labexpln          TEXT    NOT NULL DEFAULT 'NA',
+    lab_conf_filename TEXT    NOT NULL DEFAULT 'UA',
+    labbookmark       TEXT    NOT NULL DEFAULT '',
+    last_attempted    BOOLEAN NOT NULL DEFAULT 0,
+    lab_completed     BOOLEAN NOT NULL DEFAULT 0,
+    lab_bookmarked    BOOLEAN NOT NULL DEFAULT 0,
+    lab_reset         BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- labex_subtype: sub-type of each "CP" lab (RD, ntfs, uac, wu, alc, wu1, w10), one row per
+-- screen for uac. frmlabs.vb:544 / frmviewandloadlab.vb:480 read `select labsubtype` (first
+-- row). frmuseraccountsettings reads `select *`: ord 3 = layout file (relative to the exe
+-- folder), ord 4 = form size "width#height" ('' = default 786x600).
+CREATE TABLE labex_subtype (
+    labind      INTEGER NOT NULL,
+    labsubtype  TEXT    NOT NULL DEFAULT '',
+    labsubind   INTEGER NOT NULL DEFAULT 1,
+    expfilepath TEXT    NOT NULL DEFAULT '',
+    formsize    TEXT    NOT NULL DEFAULT ''
+);
+
+-- lab_profconfig: lab profiles. Read by name only (profind, viewlab, showanswer, verifyans).
+-- Modsavelabs restore inserts (profname,showanswer,verifyans,viewlab,userprof) without the
+-- key, so profind is autonumber. "DefaultProfile" is reserved (seeded below, userprof=0).
+CREATE TABLE lab_profconfig (
+    profind    INTEGER PRIMARY KEY AUTOINCREMENT,
+    profname   TEXT    NOT NULL DEFAULT '',
+    showanswer BOOLEAN NOT NULL DEFAULT 0,
+    verifyans  BOOLEAN NOT NULL DEFAULT 0,
+    viewlab    BOOLEAN NOT NULL DEFAULT 0,
+    userprof   BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- lab_conf: the state of a lab under a named profile, a row exists <=> the lab is enabled
+-- for that profile. Read by name only (frmlabs, Modsavelabs, frmlabsimulator, ...). No code
+-- inserts into it yet (the lab configuration window is missing).
+CREATE TABLE lab_conf (
+    profind           INTEGER NOT NULL,
+    labind            INTEGER NOT NULL,
+    last_attempted    BOOLEAN NOT NULL DEFAULT 0,
+    lab_completed     BOOLEAN NOT NULL DEFAULT 0,
+    lab_bookmarked    BOOLEAN NOT NULL DEFAULT 0,
+    lab_reset         BOOLEAN NOT NULL DEFAULT 0,
+    lab_conf_filename TEXT    NOT NULL DEFAULT 'UA'
+);
+
+-- labcpex_answers: answers of "CP" labs (labsubtype uac/alc/w10 ...).
+-- `select *` ordinals: ord 1 = expected answer, ord 2 = labuseranswers (Modsavelabs.vb:634-635
+-- and :1073, frmuseraccountsettings.vb:51-52/649/676/1486), ord 4 = labsubtype1, the
+-- category "locservice"/"cameraaccess" (001 frmwindows10labs.4.vb:15, a copy not built).
+-- labsubtype1 is also selected by name (frmuseraccountsettings.vb:1791). 'NA' = no answer.
+CREATE TABLE labcpex_answers (
+    labind         INTEGER NOT NULL,
+    labanswers     TEXT    NOT NULL DEFAULT 'NA',
+    labuseranswers TEXT    NOT NULL DEFAULT 'NA',
+    labsubtype     TEXT    NOT NULL DEFAULT '',
+    labsubtype1    TEXT    NOT NULL DEFAULT 'NA'
+);
+
+-- ========================================================================================
+-- Lab content of frmlabsimulator (DTM, DTM1, DTI, DTI1, HS, DTMI) and FRMLABSIMULATOR1 (DTI2)
+-- Qid/QID = labex_expln.labind.
+-- ========================================================================================
+
+-- tblhtmlfilepath: HTML explanation per lab, frmlabsimulator.2.vb:60 reads ord 1 into a
+-- String ('NA' = none).
+CREATE TABLE tblhtmlfilepath (
+    Qid          INTEGER NOT NULL,
+    htmlfilepath TEXT    NOT NULL DEFAULT 'NA'
+);
+
+-- DragNDrop_matchtype (DTM): read by name and by explicit select lists only.
+-- AnsSrno 1..n without gaps, AnsSel = AnsSrno of the dropped question (0 = none),
+-- AnsRand = shuffle slot (0 = not shuffled yet, saved and read into Integer/Short).
+CREATE TABLE DragNDrop_matchtype (
+    QID            INTEGER NOT NULL,
+    AnsSrno        INTEGER NOT NULL,
+    Question       TEXT    NOT NULL DEFAULT '',
+    Answer         TEXT    NOT NULL DEFAULT '',
+    AnsCor         BOOLEAN NOT NULL DEFAULT 0,
+    AnsSel         INTEGER NOT NULL DEFAULT 0,
+    AnsRand        INTEGER NOT NULL DEFAULT 0,
+    Quesctlvisible BOOLEAN NOT NULL DEFAULT 0,
+    AnsCtlVisible  BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- DragNDrop_matchtype1 (DTM1): read by name / select lists. Question/Answer 'NA' = none.
+-- AnsSel stays nullable: the reset sets it to Null and every reader checks IsDBNull.
+CREATE TABLE DragNDrop_matchtype1 (
+    Qid      INTEGER NOT NULL,
+    AnsInd   INTEGER NOT NULL,
+    Question TEXT    NOT NULL DEFAULT 'NA',
+    Answer   TEXT    NOT NULL DEFAULT 'NA',
+    AnsSel   TEXT
+);
+
+-- DragNDrop_ImageType (DTI): read by name / select lists. AnsSrNo 1..12 (slots),
+-- Dispcoranssrno <> 0 marks a graded slot, AnsSel = AnsSrNo of the dropped answer.
+CREATE TABLE DragNDrop_ImageType (
+    QID            INTEGER NOT NULL,
+    AnsSrNo        INTEGER NOT NULL,
+    Answer         TEXT    NOT NULL DEFAULT '',
+    AnsSel         INTEGER NOT NULL DEFAULT 0,
+    AnsRnd         INTEGER NOT NULL DEFAULT 0,
+    Dispcoranssrno INTEGER NOT NULL DEFAULT 0,
+    AnsCtlVisible  BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- DragNDrop_Imagepath (DTI exhibit): `select imagepath,QName` (frmlabsimulator.4.vb:325).
+CREATE TABLE DragNDrop_Imagepath (
+    Qid       INTEGER NOT NULL,
+    imagepath TEXT    NOT NULL DEFAULT '',
+    QName     TEXT    NOT NULL DEFAULT ''
+);
+
+-- DragNdropimgcoord (DTI drop slots on the exhibit, in rowid order): read by name
+-- (frmlabsimulator.5.vb:17, Ctltype='Label' and CtlVisible=yes).
+CREATE TABLE DragNdropimgcoord (
+    Qid        INTEGER NOT NULL,
+    CtlType    TEXT    NOT NULL DEFAULT 'Label',
+    CtlVisible BOOLEAN NOT NULL DEFAULT 0,
+    CtlTop     REAL    NOT NULL DEFAULT 0,
+    CtlLeft    REAL    NOT NULL DEFAULT 0,
+    CtlWidth   REAL    NOT NULL DEFAULT 0,
+    CtlHeight  REAL    NOT NULL DEFAULT 0
+);
+
+-- DragNDrop_imagematchtype (DTMI): Modsavelabs.vb:678-679 reads `select *` ord 2 = Aimgpath
+-- (expected, 'NA' = not graded) and ord 3 = AnsSel, AnsSel reset value is 'NA'.
+CREATE TABLE DragNDrop_imagematchtype (
+    Qid      INTEGER NOT NULL,
+    ImgInd   INTEGER NOT NULL,
+    Aimgpath TEXT    NOT NULL DEFAULT 'NA',
+    AnsSel   TEXT    NOT NULL DEFAULT 'NA',
+    Qimgpath TEXT    NOT NULL DEFAULT 'NA'
+);
+
+-- HsIconCoord (HS: the learners click marker / shown answer). `select *` ordinals:
+-- 0 CtlName .. 5 CtlHeight (Modsavelabs.vb:1245-1250), 8 AnsCor (frmlabsimulator.5.vb:459/597).
+-- frmlabsimulator.6.vb:582/643 insert without AnsCor, hence its default.
+CREATE TABLE HsIconCoord (
+    CtlName   TEXT    NOT NULL DEFAULT '',
+    CtlType   TEXT    NOT NULL DEFAULT '',
+    Ctltop    REAL    NOT NULL DEFAULT 0,
+    CtlLeft   REAL    NOT NULL DEFAULT 0,
+    CtlWidth  REAL    NOT NULL DEFAULT 0,
+    CtlHeight REAL    NOT NULL DEFAULT 0,
+    QID       INTEGER NOT NULL DEFAULT 0,
+    CtlPath   TEXT    NOT NULL DEFAULT '',
+    AnsCor    BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- HSImgCoord (HS question): 'PictureBox' row = exhibit (CtlPath), 'Panel' row = correct
+-- rectangle whose CtlWidth/CtlHeight hold the RIGHT/BOTTOM edges. Read by name, plus ord 7
+-- = CtlPath (frmlabsimulator.5.vb:435), laid out like HsIconCoord without AnsCor.
+CREATE TABLE HSImgCoord (
+    CtlName   TEXT    NOT NULL DEFAULT '',
+    CtlType   TEXT    NOT NULL DEFAULT '',
+    CtlTop    REAL    NOT NULL DEFAULT 0,
+    CtlLeft   REAL    NOT NULL DEFAULT 0,
+    CtlWidth  REAL    NOT NULL DEFAULT 0,
+    CtlHeight REAL    NOT NULL DEFAULT 0,
+    QID       INTEGER NOT NULL DEFAULT 0,
+    CtlPath   TEXT    NOT NULL DEFAULT ''
+);
+
+-- DragNDrop_Imagetype1qus (DTI1, one row per sub-question). `select *` ordinals:
+-- ord 0 = option image file (frmlabsimulator.6.vb:233), ord 4 = SubQID (.6.vb:254),
+-- ord 6 = userans (Modsavelabs.vb:888). By name: Qid, SubQID, userans, imgpathoriginal,
+-- Expln (frmflashcard.vb:42, 'NA' = none), Subqus (sub-question text).
+-- frmflashcard.vb:42 filters on "SubId", which is not a column (every other query uses
+-- SubQID), not added here.
+CREATE TABLE DragNDrop_Imagetype1qus (
+    imgpath         TEXT    NOT NULL DEFAULT '',
+    Expln           TEXT    NOT NULL DEFAULT 'NA',
+    Qid             INTEGER NOT NULL,
+    Subqus          TEXT    NOT NULL DEFAULT '',
+    SubQID          INTEGER NOT NULL DEFAULT 1,
+    imgpathoriginal TEXT    NOT NULL DEFAULT '',
+    userans         BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- DragNDrop_Imagetype1subqus (DTI1 options): ord 0 = image index, ord 1 = image path
+-- (frmlabsimulator.6.vb:172/373), filtered by Qid, SubQid, corimage.
+CREATE TABLE DragNDrop_Imagetype1subqus (
+    ImgInd   INTEGER NOT NULL,
+    Imgpath  TEXT    NOT NULL DEFAULT '',
+    Qid      INTEGER NOT NULL,
+    SubQid   INTEGER NOT NULL DEFAULT 1,
+    corimage BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- DragNDrop_Imagetype1coord (DTI1 target boxes): ord 2 top, ord 3 left, ord 4 RIGHT,
+-- ord 5 BOTTOM (frmlabsimulator.6.vb:93-96, 282-296, 339-351).
+CREATE TABLE DragNDrop_Imagetype1coord (
+    Qid       INTEGER NOT NULL,
+    SubQid    INTEGER NOT NULL DEFAULT 1,
+    ctltop    REAL    NOT NULL DEFAULT 0,
+    ctlleft   REAL    NOT NULL DEFAULT 0,
+    ctlwidth  REAL    NOT NULL DEFAULT 0,
+    ctlheight REAL    NOT NULL DEFAULT 0
+);
+
+-- DragNDrop_Imagetype1userans (DTI1 placed images): read by name, inserted with
+-- (Ctltop,Ctlleft,Ctlwidth,Ctlheight,imgind,Qid).
+CREATE TABLE DragNDrop_Imagetype1userans (
+    Ctltop    REAL    NOT NULL DEFAULT 0,
+    Ctlleft   REAL    NOT NULL DEFAULT 0,
+    Ctlwidth  REAL    NOT NULL DEFAULT 0,
+    Ctlheight REAL    NOT NULL DEFAULT 0,
+    imgind    INTEGER NOT NULL DEFAULT 0,
+    Qid       INTEGER NOT NULL
+);
+
+-- DragNDrop_Imagetype2qus (DTI2, FRMLABSIMULATOR1). `select *` ordinals: ord 0 = exhibit image
+-- (FRMLABSIMULATOR1.VB:172/939/1661), ord 1 = explanation text ('NA' = none), ord 2 = html
+-- path (both CStr, :935-936). By name: Qid, SubQID, Subqus, userans, Imgoriginalpath.
+-- SubQID at 4 and userans at 6 as in DragNDrop_Imagetype1qus.
+CREATE TABLE DragNDrop_Imagetype2qus (
+    imgpath         TEXT    NOT NULL DEFAULT '',
+    Expln           TEXT    NOT NULL DEFAULT 'NA',
+    htmlpath        TEXT    NOT NULL DEFAULT 'NA',
+    Qid             INTEGER NOT NULL,
+    SubQID          INTEGER NOT NULL DEFAULT 1,
+    Subqus          TEXT    NOT NULL DEFAULT '',
+    userans         BOOLEAN NOT NULL DEFAULT 0,
+    Imgoriginalpath TEXT    NOT NULL DEFAULT ''
+);
+
+-- DragNDrop_Imagetype2subqus (DTI2 options): ord 0 = ImgInd, ord 1 = image path, ord 4 =
+-- sub-type string (FRMLABSIMULATOR1.VB:251/645/754/1070-1072), by name: Qid, SubQid, ImgInd,
+-- corimage, imgpathoriginal.
+CREATE TABLE DragNDrop_Imagetype2subqus (
+    ImgInd          INTEGER NOT NULL,
+    Imgpath         TEXT    NOT NULL DEFAULT '',
+    Qid             INTEGER NOT NULL,
+    SubQid          INTEGER NOT NULL DEFAULT 1,
+    subqtype        TEXT    NOT NULL DEFAULT 'NA',
+    corimage        BOOLEAN NOT NULL DEFAULT 0,
+    imgpathoriginal TEXT    NOT NULL DEFAULT ''
+);
+
+-- DragNDrop_Imagetype2coord (DTI2 target boxes, ctlind 1 = End A, 2 = End B, 3 = power).
+-- ord 2 top, ord 3 left, ord 4 RIGHT, ord 5 BOTTOM (FRMLABSIMULATOR1.VB:207-208, 397-400),
+-- TEXT because values may be '#'-joined alternatives ending in '#'. By name: SubQid, ctlind.
+CREATE TABLE DragNDrop_Imagetype2coord (
+    Qid       INTEGER NOT NULL,
+    SubQid    INTEGER NOT NULL DEFAULT 1,
+    ctltop    TEXT    NOT NULL DEFAULT '0',
+    ctlleft   TEXT    NOT NULL DEFAULT '0',
+    Ctlwidth  TEXT    NOT NULL DEFAULT '0',
+    ctlheight TEXT    NOT NULL DEFAULT '0',
+    ctlind    INTEGER NOT NULL DEFAULT 0
+);
+
+-- DragNDrop_Imagetype2userans (DTI2 placed images): read by name, inserted with
+-- (Ctltop,Ctlleft,Ctlwidth,Ctlheight,imgind,ctlind,Qid,subqid).
+CREATE TABLE DragNDrop_Imagetype2userans (
+    Ctltop    REAL    NOT NULL DEFAULT 0,
+    Ctlleft   REAL    NOT NULL DEFAULT 0,
+    Ctlwidth  REAL    NOT NULL DEFAULT 0,
+    Ctlheight REAL    NOT NULL DEFAULT 0,
+    imgind    INTEGER NOT NULL DEFAULT 0,
+    ctlind    INTEGER NOT NULL DEFAULT 0,
+    Qid       INTEGER NOT NULL,
+    subqid    INTEGER NOT NULL DEFAULT 1
+);
+
+-- ========================================================================================
+-- WAP / WAP1 / WAP2 / w7 labs: devices and graded settings (frmconsole, Modsavelabs,
+-- frmwirelessnetworkprop, and the missing frmaccesspoint / frmipv4properties / frmdhcpserver)
+-- 'UA' = unassigned (frmconsole, frmwirelessnetworkprop, Modsavelabs use it).
+-- userstatus = yes marks rows the learner made, the default (no) marks lab rows.
+-- ========================================================================================
+
+-- waptypeques: graded device settings of a lab. `select *` ordinals (Modsavelabs.vb:95-100,
+-- 657-658, 1086): ord 1 devname, 2 devtype, 3 devvalue (expected), 4 devfldtype ('console' rows
+-- are skipped), 6 key passed to fetch_*_info (IsDBNull-checked, so nullable), 7 userans (w7).
+-- By name: labind, labsuccess, devtype, devfldtype. Reset sets userans='UA'.
+-- (A `qid` column appears only in Modsavelabs.save_useransto_waptable1, which nothing calls.)
+CREATE TABLE waptypeques (
+    labind     INTEGER NOT NULL,
+    devname    TEXT    NOT NULL DEFAULT '',
+    devtype    TEXT    NOT NULL DEFAULT '',
+    devvalue   TEXT    NOT NULL DEFAULT '',
+    devfldtype TEXT    NOT NULL DEFAULT '',
+    labsuccess BOOLEAN NOT NULL DEFAULT 0,
+    devfldans  TEXT,
+    userans    TEXT    NOT NULL DEFAULT 'UA'
+);
+
+-- devcoord: device diagram of a WAP lab (frmconsole). By name: qid, CtlType, CtlLeft,
+-- CtlTop, CtlHeight, CtlWidth. `select *` ordinals: ord 6 = diagram image on the
+-- 'PictureBox' row (frmconsole.vb:62), ord 8 = device name and ord 10 = device category
+-- ("PC", "Work Station", "Wireless PC", "Server", "AccessPoint") on 'Panel' rows
+-- (frmconsole.vb:43-45, 598-599). CtlName and devdesc only fill ord 0 and ord 9.
+CREATE TABLE devcoord (
+    CtlName   TEXT    NOT NULL DEFAULT '',
+    CtlType   TEXT    NOT NULL DEFAULT '',
+    CtlTop    REAL    NOT NULL DEFAULT 0,
+    CtlLeft   REAL    NOT NULL DEFAULT 0,
+    CtlWidth  REAL    NOT NULL DEFAULT 0,
+    CtlHeight REAL    NOT NULL DEFAULT 0,
+    CtlPath   TEXT    NOT NULL DEFAULT '',
+    qid       INTEGER NOT NULL DEFAULT 0,
+    devname   TEXT    NOT NULL DEFAULT '',
+    devdesc   TEXT    NOT NULL DEFAULT '',
+    devcat    TEXT    NOT NULL DEFAULT ''
+);
+
+-- pcipv4prop: workstation IP settings. `select *` ordinals 0-11 in this order
+-- (Modsavelabs.vb:247-255, 1887-1900, frmconsole.vb:259-268, 495-496).
+-- frmconsole.vb:390 inserts only (interfacetype,ipadd,maskadd,defgateway,hostname,macaddr,
+-- ipautomatic): pref_dns, alt_dns, dnsautomatic, qid, userstatus take their defaults.
+CREATE TABLE pcipv4prop (
+    interfacetype TEXT    NOT NULL DEFAULT '',
+    hostname      TEXT    NOT NULL DEFAULT '',
+    ipadd         TEXT    NOT NULL DEFAULT 'UA',
+    maskadd       TEXT    NOT NULL DEFAULT 'UA',
+    defgateway    TEXT    NOT NULL DEFAULT 'UA',
+    pref_dns      TEXT    NOT NULL DEFAULT 'UA',
+    alt_dns       TEXT    NOT NULL DEFAULT 'UA',
+    ipautomatic   BOOLEAN NOT NULL DEFAULT 0,
+    dnsautomatic  BOOLEAN NOT NULL DEFAULT 0,
+    macaddr       TEXT    NOT NULL DEFAULT 'UA',
+    qid           INTEGER NOT NULL DEFAULT 0,
+    userstatus    BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- pcwirelessconf: wireless PC settings. `select *` ordinals 0-5 and 7 in this order
+-- (Modsavelabs.vb:361-365 ord 2 = SSID, ord 4 = passphrase, 1816-1822 ord 7 = userstatus).
+-- frmwirelessnetworkprop.vb:63 updates a column "password", the column is passwd (as in its
+-- own insert at :75 and in Modsavelabs), so that update fails until the code is fixed.
+CREATE TABLE pcwirelessconf (
+    interfacetype TEXT    NOT NULL DEFAULT '',
+    hostname      TEXT    NOT NULL DEFAULT '',
+    netname       TEXT    NOT NULL DEFAULT 'UA',
+    nettype       TEXT    NOT NULL DEFAULT 'UA',
+    passwd        TEXT    NOT NULL DEFAULT 'UA',
+    encrtype      TEXT    NOT NULL DEFAULT 'UA',
+    qid           INTEGER NOT NULL DEFAULT 0,
+    userstatus    BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- dhcpserver_tbl: server / DHCP settings. `select *` ordinals 0-9 in this order
+-- (Modsavelabs.vb:170-179, 1851-1861, frmconsole.vb:460 ord 1 = mask). The live loader
+-- (Modsavelabs.vb:1516) inserts without macaddr.
+CREATE TABLE dhcpserver_tbl (
+    servipadd        TEXT    NOT NULL DEFAULT 'UA',
+    servsubnetmask   TEXT    NOT NULL DEFAULT 'UA',
+    serverdefgateway TEXT    NOT NULL DEFAULT 'UA',
+    dhcpstartadd     TEXT    NOT NULL DEFAULT 'UA',
+    dhcpendadd       TEXT    NOT NULL DEFAULT 'UA',
+    dhcpsubnetmask   TEXT    NOT NULL DEFAULT 'UA',
+    dhcpdefgateway   TEXT    NOT NULL DEFAULT 'UA',
+    dhcpdns1add      TEXT    NOT NULL DEFAULT 'UA',
+    dhcpdns2add      TEXT    NOT NULL DEFAULT 'UA',
+    hostname         TEXT    NOT NULL DEFAULT '',
+    macaddr          TEXT    NOT NULL DEFAULT 'UA',
+    qid              INTEGER NOT NULL DEFAULT 0
+);
+
+-- dhcp_userlogin: server login. `select *` ord 0 sername, 1 username, 2 password
+-- (Modsavelabs.vb:205-207).
+CREATE TABLE dhcp_userlogin (
+    sername  TEXT NOT NULL DEFAULT 'UA',
+    username TEXT NOT NULL DEFAULT 'UA',
+    password TEXT NOT NULL DEFAULT 'UA'
+);
+
+-- accpoint_setup_autoconfdhcp: access point LAN/DHCP settings. `select *` ordinals 0-8 in
+-- this order: grading (Modsavelabs.vb:419-427: 0 local ip, 1 mask, 2 DHCP start, 3 max users,
+-- 4 lease time, 5/6 DNS), the console ping (frmconsole.vb:439 ord 1 = mask), and the answer
+-- file, whose fields 1-9 = ord 0-8 are reloaded as localip_add..interfacetype
+-- (Modsavelabs.vb:1986-1994 -> 1666), ord 15 = userstatus (Modsavelabs.vb:1996).
+-- The live loader inserts without dhcpmacadd..domain_name.
+CREATE TABLE accpoint_setup_autoconfdhcp (
+    localip_add      TEXT    NOT NULL DEFAULT 'UA',
+    local_subnetmask TEXT    NOT NULL DEFAULT 'UA',
+    dhcp_startadd    TEXT    NOT NULL DEFAULT 'UA',
+    max_dhcpusers    INTEGER NOT NULL DEFAULT 0,
+    client_leasetime INTEGER NOT NULL DEFAULT 0,
+    staticdns1       TEXT    NOT NULL DEFAULT 'UA',
+    staticdns2       TEXT    NOT NULL DEFAULT 'UA',
+    hostname         TEXT    NOT NULL DEFAULT '',
+    interfacetype    TEXT    NOT NULL DEFAULT '',
+    dhcpmacadd       TEXT    NOT NULL DEFAULT 'UA',
+    router_macadd    TEXT    NOT NULL DEFAULT 'UA',
+    router_name      TEXT    NOT NULL DEFAULT 'UA',
+    host_name        TEXT    NOT NULL DEFAULT 'UA',
+    domain_name      TEXT    NOT NULL DEFAULT 'UA',
+    qid              INTEGER NOT NULL DEFAULT 0,
+    userstatus       BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- accpoint_setup_staticip: only deleted and backed up (select *) by live code, columns as in
+-- the (dead) restore insert, Modsavelabs.vb:2512.
+CREATE TABLE accpoint_setup_staticip (
+    localip_add      TEXT    NOT NULL DEFAULT 'UA',
+    local_subnetmask TEXT    NOT NULL DEFAULT 'UA',
+    def_gateway      TEXT    NOT NULL DEFAULT 'UA',
+    dhcp_startadd    TEXT    NOT NULL DEFAULT 'UA',
+    max_dhcpusers    INTEGER NOT NULL DEFAULT 0,
+    client_leasetime INTEGER NOT NULL DEFAULT 0,
+    staticdns1       TEXT    NOT NULL DEFAULT 'UA',
+    staticdns2       TEXT    NOT NULL DEFAULT 'UA',
+    hostname         TEXT    NOT NULL DEFAULT '',
+    interfacetype    TEXT    NOT NULL DEFAULT '',
+    dhcpmacadd       TEXT    NOT NULL DEFAULT 'UA',
+    router_macadd    TEXT    NOT NULL DEFAULT 'UA',
+    router_name      TEXT    NOT NULL DEFAULT 'UA',
+    host_name        TEXT    NOT NULL DEFAULT 'UA',
+    domain_name      TEXT    NOT NULL DEFAULT 'UA',
+    qid              INTEGER NOT NULL DEFAULT 0,
+    userstatus       BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- accpoint_wireless: access point wireless settings. `select *` ordinals 0-8 and 10 in this
+-- order (Modsavelabs.vb:435-443, 1926-1935): 2 = SSID, 3 channel, 4 broadcast, 5 security
+-- mode, 7 hostname, 8 passphrase, 10 userstatus. All values are bound as text.
+CREATE TABLE accpoint_wireless (
+    wireless_conf      TEXT    NOT NULL DEFAULT 'UA',
+    wireless_netmode   TEXT    NOT NULL DEFAULT 'UA',
+    wireless_netname   TEXT    NOT NULL DEFAULT 'UA',
+    wireless_channel   TEXT    NOT NULL DEFAULT 'UA',
+    wireless_broadcast TEXT    NOT NULL DEFAULT 'UA',
+    wireless_secmode   TEXT    NOT NULL DEFAULT 'UA',
+    wireless_macfilter TEXT    NOT NULL DEFAULT 'UA',
+    hostname           TEXT    NOT NULL DEFAULT '',
+    wireless_secpass   TEXT    NOT NULL DEFAULT 'UA',
+    qid                INTEGER NOT NULL DEFAULT 0,
+    userstatus         BOOLEAN NOT NULL DEFAULT 0
+);
+
+-- accpoint_macfilter: access point MAC filter. `select *` ordinals 0-7 in this order
+-- (Modsavelabs.vb:480-481, 1958-1966): 1 clientmacaddr ('NA' = empty slot), 3 permit,
+-- 4 deny, 6 userstatus, 7 useransind.
+CREATE TABLE accpoint_macfilter (
+    devname        TEXT    NOT NULL DEFAULT '',
+    clientmacaddr  TEXT    NOT NULL DEFAULT 'NA',
+    clienthostname TEXT    NOT NULL DEFAULT '',
+    permit         BOOLEAN NOT NULL DEFAULT 0,
+    deny           BOOLEAN NOT NULL DEFAULT 0,
+    qid            INTEGER NOT NULL DEFAULT 0,
+    userstatus     BOOLEAN NOT NULL DEFAULT 0,
+    useransind     INTEGER NOT NULL DEFAULT 0
+);
+
+-- ========================================================================================
+-- Screenshot sims (MiveMex frmaccountlockoutpolicy, frmmobiledevicelab, frmwindows10labs,
+-- frmlockoutthreshold, frmpasswordpolicy, frmsim3showcorans, Valrifen frmuseraccountsettings)
+-- ========================================================================================
+
+-- netdgm_devcoord: scratch table, rebuilt from a layout file for every screen. The loaders
+-- read `select *` GetName/GetFieldType (also on an empty table), then insert every column
+-- with `insert into netdgm_devcoord(<all columns>)`, one layout-file line per column in THIS
+-- order, configstr quotes System.String values only, so the coordinates are REAL.
+-- By name: CtlType ('Panel' rows are regions), CtlLeft, CtlTop, CtlHeight, CtlWidth, devname.
+-- `select *` ordinals: ord 6 = region name = devname (e.g. frmaccountlockoutpolicy.vb:239,
+-- frmuseraccountsettings.vb:464), ord 7 = screenshot file of the first row
+-- (frmwindows10labs.3.vb:23, frmmobiledevicelab.vb:117, frmuseraccountsettings.vb:309).
+CREATE TABLE netdgm_devcoord (
+    CtlName   TEXT NOT NULL DEFAULT '',
+    CtlType   TEXT NOT NULL DEFAULT '',
+    CtlLeft   REAL NOT NULL DEFAULT 0,
+    CtlTop    REAL NOT NULL DEFAULT 0,
+    CtlHeight REAL NOT NULL DEFAULT 0,
+    CtlWidth  REAL NOT NULL DEFAULT 0,
+    devname   TEXT NOT NULL DEFAULT '',
+    CtlPath   TEXT NOT NULL DEFAULT ''
+);
+
+-- tbl_sim1_expfilepath: one row per screen (step) of a sim question. `select *` ordinals:
+-- ord 3 = layout file (relative to the exe folder), ord 4 = form size "width#height"
+-- ('' = default size of the form) (frmaccountlockoutpolicy.vb:104/222, frmmobiledevicelab.vb:262,
+-- frmwindows10labs.3.vb:43/145). coransimage by name ('NA' = none, frmsim3showcorans.vb:12).
+CREATE TABLE tbl_sim1_expfilepath (
+    qid         INTEGER NOT NULL,
+    subqtype    TEXT    NOT NULL DEFAULT '',
+    subqid      INTEGER NOT NULL DEFAULT 1,
+    expfilepath TEXT    NOT NULL DEFAULT '',
+    formsize    TEXT    NOT NULL DEFAULT '',
+    coransimage TEXT    NOT NULL DEFAULT 'NA'
+);
+
+-- tbl_sim1quesans: answer of a sim question, one row per (qid, subqtype) ('alc', 'mapp', 'w10').
+-- `select *` ordinals: ord 3 = correct answer (frmmobiledevicelab.vb:45/1210,
+-- frmwindows10labs.5.vb:638), ord 4 = userans ('NA' = not answered, most reads, e.g.
+-- frmaccountlockoutpolicy.vb:297, frmpasswordpolicy.vb:26, frmwindows10labs.5.vb:145),
+-- ord 6 = subqtype1 (frmwindows10labs.7.vb:17, .8.vb:595, .9.vb:120, also by name).
+-- CONFLICT: frmlockoutthreshold.vb:47 and frmwindows10labs.7.vb:70/286/307/352/587/613,
+-- .8.vb:270 read the user answer from ord 2 (ported from labcpex_answers, where it is ord 2).
+-- Here ord 2 is subqtype, those reads need 4 (or "userans") in the code.
+-- subqid and remarks are not used by the code, they only fill ord 1 and ord 5.
+CREATE TABLE tbl_sim1quesans (
+    qid       INTEGER NOT NULL,
+    subqid    INTEGER NOT NULL DEFAULT 1,
+    subqtype  TEXT    NOT NULL DEFAULT '',
+    corans    TEXT    NOT NULL DEFAULT 'NA',
+    userans   TEXT    NOT NULL DEFAULT 'NA',
+    remarks   TEXT    NOT NULL DEFAULT 'NA',
+    subqtype1 TEXT    NOT NULL DEFAULT 'NA'
+);
+-- Also CONFLICT: MiveMex frmwindows10labs.6.vb:68, .8.vb:301 and .8.vb:335 query
+-- `labcpex_answers where qid=.. and subqtype='w10'`, labcpex_answers has no qid/subqtype
+-- (answers are written to tbl_sim1quesans), so those queries fail until the code is fixed.
+
+-- ========================================================================================
+-- seed
+-- Base rows only. Lab content rows (labex_expln, labex_subtype, labcpex_answers, the
+-- DragNDrop_* / HS tables, waptypeques and device tables, devcoord, tbl_sim1_* ...) are
+-- added below by the lab-content seed, write them with explicit column lists.
+-- ========================================================================================
+
+-- The reserved default profile: not a user profile (backup/restore skips it), all features on.
+INSERT INTO lab_profconfig (profname, showanswer, verifyans, viewlab, userprof)
+VALUES ('DefaultProfile', 1, 1, 1, 0);
+
+-- seed: issue 5 the lab list (labs-sim.txt holds the same indexes and titles)
+INSERT INTO labex_expln (labind, labqus, labtype, labbookmark) VALUES
+    (1, 'Install memory modules', 'DTM', 'lab1'),
+    (2, 'Match the expansion cards', 'DTM1', 'lab2'),
+    (8, 'Configure a wireless access point', 'WAP', 'lab8'),
+    (9, 'Configure a workstation from the console', 'WAP1', 'lab9'),
+    (10, 'Set up a network from the command prompt', 'WAP2', 'lab10'),
+    (3, 'Identify laptop components', 'DTI', 'lab3'),
+    (4, 'Printer parts and their functions', 'DTI1', 'lab4'),
+    (11, 'Windows 7 features', 'w7', 'lab11'),
+    (12, 'Allow Remote Desktop connections', 'CP', 'lab12'),
+    (13, 'Format a volume as NTFS', 'CP', 'lab13'),
+    (14, 'User account settings', 'CP', 'lab14'),
+    (16, 'Account lockout policy', 'CP', 'lab16'),
+    (17, 'Connect a mobile device to Wi-Fi', 'CP', 'lab17'),
+    (5, 'Locate the SIM card slot', 'HS', 'lab5'),
+    (6, 'Match the symptoms to their causes', 'DTMI', 'lab6'),
+    (7, 'Arrange the troubleshooting steps', 'DTI2', 'lab7'),
+    (15, 'Configure Windows Update', 'CP', 'lab15'),
+    (18, 'Windows 10 settings', 'CP', 'lab18');
+INSERT INTO labex_subtype (labind, labsubtype) VALUES
+    (12, 'RD'),
+    (13, 'ntfs'),
+    (14, 'uac'),
+    (16, 'alc'),
+    (17, 'wu1'),
+    (15, 'wu'),
+    (18, 'w10');
