@@ -263,7 +263,7 @@ Public Class frmlabsimmain
         If File.Exists(c) Then
             File.Delete(c)
         End If
-        Dim sourceUrl As String = "https://www.dalnofen.com/CE-Updates/SE/netsims.xml"
+        Dim sourceUrl As String = System.Configuration.ConfigurationManager.AppSettings("UpdatesUrl")
 
         server_version = "" : server_release = "" : client_version = ""
 

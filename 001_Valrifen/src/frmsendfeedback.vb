@@ -112,7 +112,7 @@ Public Class frmsendfeedback
                 Dim request_content As HttpWebRequest
                 Dim sparam As String
 
-                uri_content = New Uri("https://www.feedbackhost.example/Feedback.php")
+                uri_content = New Uri(System.Configuration.ConfigurationManager.AppSettings("FeedbackUrl"))
 
                 request_content = HttpWebRequest.Create(uri_content)
                 sparam = ""

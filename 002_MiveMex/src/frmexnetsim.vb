@@ -76,7 +76,7 @@ Public Class frmexnetsim
         If IO.File.Exists(localpath) = True Then
             IO.File.Delete(localpath)
         End If
-        Dim onlinepath As String = "https://updates.example/updates/netsims.xml"
+        Dim onlinepath As String = System.Configuration.ConfigurationManager.AppSettings("UpdatesUrl")
         Dim vOnVersion As String = ""
         Dim vLocVersion As String = My.Application.Info.Version.ToString
         Try
