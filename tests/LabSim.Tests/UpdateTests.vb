@@ -8,9 +8,11 @@ Imports MiveMex
 ''' (`End`) runs with the program started as a process on a display of its own.
 ''' </summary>
 Public Class UpdateTests
-    ' The programs carry version 1.0.0; the stand-in announces a newer one or the same.
-    Const Newer As String = "2.0.0"
-    Const Same As String = "1.0.0"
+    ' The code compares with My.Application.Info.Version, the entry assembly's: in the test
+    ' process the test host's, in the programs 1.0.0. The stand-in announces that one or a newer.
+    Shared ReadOnly Running As Version = Reflection.Assembly.GetEntryAssembly().GetName().Version
+    Shared ReadOnly Same As String = Running.ToString(3)
+    Shared ReadOnly Newer As String = (Running.Major + 1) & ".0.0"
 
     Private Shared Function CheckForUpdates(ByVal f As Form, ByVal menu As String) As ToolStripMenuItem
         Dim strip = f.Controls.OfType(Of MenuStrip)().First()
