@@ -29,6 +29,13 @@ Public Module Ui
     Private Sub Start()
         Dim ready As New ManualResetEvent(False)
         uithread = New Thread(Sub()
+                                  ' Under the test host the entry assembly is the host, so My.Application.Info would name
+                                  ' the host's folder: point each program's My.Application (one a thread) at its own assembly, in bin/.
+                                  For Each program In {"MiveMex.My.MyProject, MiveMex", "Valrifen.My.MyProject, Valrifen-demo"}
+                                      Dim myproject As Type = Type.GetType(program, True)
+                                      Dim app As Object = myproject.GetProperty("Application", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).GetValue(Nothing)
+                                      GetType(ApplicationServices.ApplicationBase).GetField("m_AssemblyInfo", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).SetValue(app, New ApplicationServices.AssemblyInfo(myproject.Assembly))
+                                  Next
                                   host = New Form
                                   Dim h = host.Handle
                                   boxtimer = New Windows.Forms.Timer With {.Interval = 50, .Enabled = True}
