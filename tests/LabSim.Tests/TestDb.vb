@@ -7,4 +7,12 @@ Public Module TestDb
         IO.File.Delete(IO.Path.Combine(App_path(), "labsim.mdb"))
         procto_accdatabase()
     End Sub
+
+    ''' <summary>The first value of a query in plain SQLite SQL (tests name no OleDb type: both programs hold one).</summary>
+    Public Function Scalar(ByVal sql As String) As Object
+        Using cmd = con.CreateCommand()
+            cmd.CommandText = sql
+            Return cmd.ExecuteScalar()
+        End Using
+    End Function
 End Module
