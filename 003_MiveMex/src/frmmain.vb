@@ -12,7 +12,7 @@ Public Class frmmain
 
         Dim obj As New frmmode
         obj.Show()
-        Me.Dispose(False)
+        Me.Hide()
     End Sub
     Private Sub procto_calldll()
 
