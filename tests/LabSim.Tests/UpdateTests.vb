@@ -8,9 +8,9 @@ Imports MiveMex
 ''' (`End`) runs with the program started as a process on a display of its own.
 ''' </summary>
 Public Class UpdateTests
-    ' The code compares with My.Application.Info.Version, the entry assembly's: in the test
-    ' process the test host's, in the programs 1.0.0. The stand-in announces that one or a newer.
-    Shared ReadOnly Running As Version = Reflection.Assembly.GetEntryAssembly().GetName().Version
+    ' The code compares with the program's version (My.Application.Info.Version, which Ui points
+    ' at the program's assembly); the stand-in announces that one or a newer.
+    Shared ReadOnly Running As Version = GetType(frmexnetsim).Assembly.GetName().Version
     Shared ReadOnly Same As String = Running.ToString(3)
     Shared ReadOnly Newer As String = (Running.Major + 1) & ".0.0"
 
@@ -44,9 +44,9 @@ Public Class UpdateTests
     Public Sub MiveMexUpdateRunsInstallerAndEnds()
         Using server As New StandInServer(Newer), program As New ProgramOnDisplay(server, "MiveMex.exe", "student1")
             ' frmmain opens the exam mode window; its Back leads to the launcher.
-            Dim w = program.WindowAt("Exam Mode")
-            program.Click(w.X + 236, w.Y + 360)
-            w = program.WindowAt("Exam Simulator/Lab Simulator")
+            Dim back = program.WindowAt("&Back")
+            program.Click(back.X + 20, back.Y + 10)
+            Dim w = program.WindowAt("Exam Simulator/Lab Simulator")
             program.Click(w.X + 20, w.Y + 12)
             program.Keys(Keys.Down, Keys.Down, Keys.Enter)
             program.Answer("Updates Available")
@@ -64,9 +64,9 @@ Public Class UpdateTests
                        f.Show()
                        CancelWhenUnderway()
                        Ui.Answers.Enqueue("Yes")
+                       Dim shown = Ui.Messages.Count
                        CheckForUpdates(f, "FileToolStripMenuItem").PerformClick()
-                       Assert.Equal("New version of A+ Exams w/Labsim.Do you want to update now?", Ui.Messages(Ui.Messages.Count - 2))
-                       Assert.Equal("Download cancelled by user", Ui.Messages.Last())
+                       Assert.Equal({"New version of A+ Exams w/Labsim.Do you want to update now?", "Download cancelled by user"}, Ui.Messages.Skip(shown))
                        Assert.True(f.Visible)
                        f.Dispose()
                    End Sub)
@@ -103,16 +103,16 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub ValrifenCancelledDownloadStays()
-        TestDb.Fresh()
         Using server As New StandInServer(Newer, 4000)
             Ui.Run(Sub()
+                       TestDb.Fresh()
                        Dim f As New Valrifen.frmlabsimmain
                        f.Show()
                        CancelWhenUnderway()
                        Ui.Answers.Enqueue("Yes")
+                       Dim shown = Ui.Messages.Count
                        CheckForUpdates(f, "mnuhelp").PerformClick()
-                       Assert.Equal("New version of A+ Labsimulator is available.Do you want to update now?", Ui.Messages(Ui.Messages.Count - 2))
-                       Assert.Equal("Download cancelled by user", Ui.Messages.Last())
+                       Assert.Equal({"New version of A+ Labsimulator is available.Do you want to update now?", "Download cancelled by user"}, Ui.Messages.Skip(shown))
                        Assert.True(f.Visible)
                        f.Dispose()
                    End Sub)
@@ -121,9 +121,9 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub ValrifenSameVersionIsLatest()
-        TestDb.Fresh()
         Using server As New StandInServer(Same)
             Ui.Run(Sub()
+                       TestDb.Fresh()
                        Dim f As New Valrifen.frmlabsimmain
                        f.Show()
                        Dim shown = Ui.Messages.Count
@@ -225,26 +225,19 @@ Friend Class ProgramOnDisplay
         doc.Load(config)
         doc.SelectSingleNode("//appSettings/add[@key='UpdatesUrl']/@value").Value = server.Url & "netsims.xml"
         doc.Save(config)
-        Dim n = 90
-        Do While IO.File.Exists("/tmp/.X" & n & "-lock")
-            n += 1
-        Loop
-        display = ":" & n
-        xvfb = Process.Start(New ProcessStartInfo("Xvfb", display & " -screen 0 1024x768x24 -nolisten tcp") With {
-                             .UseShellExecute = False, .RedirectStandardError = True})
-        Dim until = DateTime.Now.AddSeconds(10)
-        Do Until IO.File.Exists("/tmp/.X11-unix/X" & n) OrElse DateTime.Now > until
-            Threading.Thread.Sleep(100)
-        Loop
+        ' Xvfb picks a free display itself and names it on its output once it is ready.
+        xvfb = Process.Start(New ProcessStartInfo("Xvfb", "-displayfd 1 -screen 0 1024x768x24 -nolisten tcp") With {
+                             .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
+        display = ":" & xvfb.StandardOutput.ReadLine()
         xdisplay = XOpenDisplay(display)
         Dim psi As New ProcessStartInfo("mono", """" & IO.Path.Combine(StandInServer.Bin, exe) & """ " & args) With {
-            .WorkingDirectory = server.Folder, .UseShellExecute = False}
+            .WorkingDirectory = server.Folder, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         psi.EnvironmentVariables("DISPLAY") = display
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
         Program = Process.Start(psi)
     End Sub
 
-    ''' <summary>The top left corner of the window with this title, once it is shown.</summary>
+    ''' <summary>The top left corner of the window (or control) with this title, once it is shown.</summary>
     Public Function WindowAt(ByVal title As String) As Drawing.Point
         Dim until = DateTime.Now.AddSeconds(20)
         Do
@@ -259,7 +252,9 @@ Friend Class ProgramOnDisplay
                 Threading.Thread.Sleep(500)
                 Return New Drawing.Point(CInt(x.Groups(1).Value), CInt(y.Groups(1).Value))
             End If
-            If DateTime.Now > until Then Throw New TimeoutException("no window " & title)
+            If DateTime.Now > until OrElse Program.HasExited Then
+                Throw New TimeoutException("no window " & title & If(Program.HasExited, ": the program ended " & Program.StandardOutput.ReadToEnd() & Program.StandardError.ReadToEnd(), ""))
+            End If
             Threading.Thread.Sleep(200)
         Loop
     End Function
@@ -297,7 +292,8 @@ Friend Class ProgramOnDisplay
         If Not Program.HasExited Then Program.Kill()
         Program.WaitForExit(5000)
         XCloseDisplay(xdisplay)
-        xvfb.Kill()
+        ' Ended as Xvfb expects (TERM), so that it takes its lock file and socket away.
+        Process.Start("kill", xvfb.Id.ToString()).WaitForExit()
         xvfb.WaitForExit(5000)
         IO.File.WriteAllText(config, configtext)
     End Sub
