@@ -168,7 +168,8 @@ Friend Class StandInServer
             Catch ex As Net.WebException When DateTime.Now < until AndAlso Not proc.HasExited
                 Threading.Thread.Sleep(100)
             Catch ex As Net.WebException
-                Throw New Exception("the stand-in did not answer: " & If(proc.HasExited, proc.StandardOutput.ReadToEnd() & proc.StandardError.ReadToEnd(), "running"), ex)
+                If Not proc.HasExited Then proc.Kill()
+                Throw New Exception("the stand-in did not answer: " & proc.StandardOutput.ReadToEnd() & proc.StandardError.ReadToEnd(), ex)
             End Try
         Loop
         ' In the test process the programs' code reads the test host's settings, which Mono keeps
@@ -219,12 +220,6 @@ Friend Class ProgramOnDisplay
     End Function
 
     Public Sub New(ByVal server As StandInServer, ByVal exe As String, ByVal args As String)
-        config = IO.Path.Combine(StandInServer.Bin, exe & ".config")
-        configtext = IO.File.ReadAllText(config)
-        Dim doc As New Xml.XmlDocument
-        doc.Load(config)
-        doc.SelectSingleNode("//appSettings/add[@key='UpdatesUrl']/@value").Value = server.Url & "netsims.xml"
-        doc.Save(config)
         ' Xvfb picks a free display itself and names it on its output once it is ready.
         xvfb = Process.Start(New ProcessStartInfo("Xvfb", "-displayfd 1 -screen 0 1024x768x24 -nolisten tcp") With {
                              .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
@@ -234,6 +229,12 @@ Friend Class ProgramOnDisplay
             .WorkingDirectory = server.Folder, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         psi.EnvironmentVariables("DISPLAY") = display
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
+        config = IO.Path.Combine(StandInServer.Bin, exe & ".config")
+        configtext = IO.File.ReadAllText(config)
+        Dim doc As New Xml.XmlDocument
+        doc.Load(config)
+        doc.SelectSingleNode("//appSettings/add[@key='UpdatesUrl']/@value").Value = server.Url & "netsims.xml"
+        doc.Save(config)
         Program = Process.Start(psi)
     End Sub
 
