@@ -37,27 +37,6 @@ Public Class frmhtmlflashcard
     End Sub
 End Class
 
-' --- issue 7 (network labs) ---
-Partial Public Class frmconsole
-    Dim prompt, prompt1 As String
-    Dim startpmt As Boolean
-End Class
-Public Class frmaccesspoint
-    Inherits Form
-End Class
-Public Class frmipv4properties
-    Inherits Form
-End Class
-Public Class frmdhcpserver
-    Inherits Form
-End Class
-Public Class frmconsole1
-    Inherits Form
-End Class
-Public Class Frmcmdprompt
-    Inherits Form
-End Class
-
 ' --- issue 8 (control-panel and Windows 7 labs) ---
 Public Class frmwindows7features
     Inherits Form

@@ -9,9 +9,16 @@ Public Class frmconsole
     Dim intmaskadd As String
     Dim intipdefgate As String
     Dim strbuffer As String = ""
+    ' The prompt's separator, the prompt of the current device, and True until the first Enter.
+    Dim prompt, prompt1 As String
+    Dim startpmt As Boolean
 
     Private Sub frmconsole_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-
+        Select Case e.CloseReason
+            Case CloseReason.UserClosing
+                save_labanswers()
+                frm_load_labs = False
+        End Select
     End Sub
 
     Private Sub frmconsole_Load(sender As Object, e As EventArgs) Handles Me.Load
@@ -59,7 +66,7 @@ Public Class frmconsole
             dtr.Read()
             ' Column 6 is a file path relative to the application folder. pic1 sizes itself to the
             ' image, and panelpic scrolls when the image is larger.
-            pic1.Load(App_path() & "\" & dtr.Item(6))
+            pic1.Load(IO.Path.Combine(App_path(), Replace(dtr.Item(6), "\", IO.Path.DirectorySeparatorChar)))
         End If
         dtr.Close()
 
@@ -175,6 +182,7 @@ Public Class frmconsole
     Private Function command_check(qrec As String) As Boolean
         Dim strq() As String
         Dim retstrq As Boolean = False
+        response = "command not found"
         strq = Split(qrec, " ")
         If UBound(strq) > 0 Then
             If UBound(strq) = 3 Then
@@ -184,6 +192,7 @@ Public Class frmconsole
                         If condcheckforipadd(strq(3)) = True Then
                             intmaskadd = strq(3)
                             procto_insertipadd()
+                            response = ""
                             retstrq = True
                         Else
                             response = "Invalid ip address"
@@ -197,6 +206,7 @@ Public Class frmconsole
                     If condcheckforipadd(strq(2)) = True Then
                         intipdefgate = strq(2)
                         procto_insertipadd()
+                        response = ""
                         retstrq = True
                     End If
                 End If
@@ -346,7 +356,7 @@ Public Class frmconsole
         Dim interfacetype As String = ""
         Dim macaddstr As String = ""
 
-        interfacetype = "Ethernet0"
+        interfacetype = IIf(devicecat = "Wireless PC", "Wireless0", "Ethernet0")
         macaddstr = "00A0.c914."
         ' A fresh random suffix is drawn on every write, so the stored physical address changes
         ' each time an address or gateway is set, e.g. "00A0.c914.b3e7".

@@ -60,7 +60,7 @@ Public Class frmwirelessnetworkprop
             If rdrqx.HasRows Then
                 ' OLE DB binds "?" parameters by position, not by name, so the AddWithValue order
                 ' must match the placeholders exactly.
-                cmdqx = New OleDbCommand("update pcwirelessconf set interfacetype=?,netname=?,nettype=?,password=?,encrtype=? where hostname=? and qid=? and userstatus=yes", con)
+                cmdqx = New OleDbCommand("update pcwirelessconf set interfacetype=?,netname=?,nettype=?,passwd=?,encrtype=? where hostname=? and qid=? and userstatus=yes", con)
                 cmdqx.Parameters.AddWithValue("@interfacetype", interfacename)
                 cmdqx.Parameters.AddWithValue("@netname", txtnetname.Text)
                 cmdqx.Parameters.AddWithValue("@nettype", securitykey)
