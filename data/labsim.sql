@@ -587,3 +587,33 @@ INSERT INTO labex_subtype (labind, labsubtype) VALUES
     (17, 'wu1'),
     (15, 'wu'),
     (18, 'w10');
+
+-- seed: issue 7 network labs (WAP, WAP1, WAP2)
+-- devcoord: the diagram picture (PictureBox row, CtlPath = ord 6) and one Panel row per device,
+-- hit box 100x100 from CtlLeft/CtlTop, devname = ord 8, devcat = ord 10. The WAP lab has no
+-- diagram: its Panel row only names the access point (frmaccesspoint sets deviceused from it).
+INSERT INTO devcoord (CtlName, CtlType, CtlTop, CtlLeft, CtlWidth, CtlHeight, CtlPath, qid, devname, devdesc, devcat) VALUES
+    ('dev1', 'Panel', 0, 0, 100, 100, '', 8, 'AP1', 'Access point', 'AccessPoint'),
+    ('pic1', 'PictureBox', 0, 0, 340, 100, 'netdgm\wap9.png', 9, '', '', ''),
+    ('dev1', 'Panel', 0, 0, 100, 100, '', 9, 'PC1', 'PC', 'PC'),
+    ('dev2', 'Panel', 0, 120, 100, 100, '', 9, 'SRV1', 'Server', 'Server'),
+    ('dev3', 'Panel', 0, 240, 100, 100, '', 9, 'AP2', 'Access point', 'AccessPoint'),
+    ('pic1', 'PictureBox', 0, 0, 220, 220, 'netdgm\wap10.png', 10, '', '', ''),
+    ('dev1', 'Panel', 0, 0, 100, 100, '', 10, 'WS1', 'Work station', 'Work Station'),
+    ('dev2', 'Panel', 0, 120, 100, 100, '', 10, 'SRV2', 'Server', 'Server'),
+    ('dev3', 'Panel', 120, 0, 100, 100, '', 10, 'WPC1', 'Wireless PC', 'Wireless PC'),
+    ('dev4', 'Panel', 120, 120, 100, 100, '', 10, 'AP3', 'Access point', 'AccessPoint');
+-- waptypeques: what each device must hold; devfldans is the fetch_*_info key, and devfldtype
+-- the same key (the answer file restores labsuccess by devtype and devfldtype).
+INSERT INTO waptypeques (labind, devname, devtype, devvalue, devfldtype, devfldans) VALUES
+    (8, 'AP1', 'accesspoint', '192.168.1.1#255.255.255.0', 'aplocalipaddmask', 'aplocalipaddmask'),
+    (8, 'AP1', 'accesspoint', '192.168.1.100#50', 'apdhcpadd', 'apdhcpadd'),
+    (8, 'AP1', 'accesspoint', 'CorpNet', 'ssidname', 'ssidname'),
+    (8, 'AP1', 'accesspoint', 'Disabled', 'ssidbr', 'ssidbr'),
+    (8, 'AP1', 'accesspoint', 'WPA2 Personal', 'wepmode', 'wepmode'),
+    (8, 'AP1', 'accesspoint', 'Secure2024', 'weppass', 'weppass'),
+    (8, 'AP1', 'accesspoint', '00:1A:2B:3C:4D:5E#yes', 'macfilter', 'macfilter'),
+    (9, 'PC1', 'workstation', '192.168.1.10#255.255.255.0', 'staticipadd', 'staticipadd'),
+    (9, 'PC1', 'workstation', '192.168.1.1', 'defaultgateway', 'defaultgateway'),
+    (10, 'WPC1', 'wirelessworkstation', 'CorpNet', 'ssidname', 'ssidname'),
+    (10, 'WPC1', 'wirelessworkstation', '192.168.1.20#255.255.255.0', 'staticipadd', 'staticipadd');

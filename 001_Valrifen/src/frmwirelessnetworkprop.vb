@@ -47,9 +47,6 @@ Public Class frmwirelessnetworkprop
             ' As with the network name, an empty password is saved as "UA" rather than an empty
             ' string.
             txtweppassword.Text = IIf(txtweppassword.Text = "", "UA", txtweppassword.Text)
-            ' The qid is fixed at 1, and deviceused is set to "AP1" on load, so every save targets
-            ' that one record.
-            lab_ind = 1
             Dim useractiveornot As Boolean = True
             ' The row is keyed by hostname and qid among active rows. An existing match is
             ' updated, otherwise a new active row is inserted.
@@ -103,18 +100,6 @@ Public Class frmwirelessnetworkprop
                 ' Only a user close runs this. The original e.Cancel is put back, so the close
                 ' goes ahead unless it was already cancelled.
                 Dim stopservice As Boolean = e.Cancel
-                Try
-                    ' Errors while hiding frmlabs are ignored so the main lab window is still
-                    ' shown.
-                    For Each form As Object In Application.OpenForms
-                        If form.name = "frmlabs" Then
-                            form.hide()
-                        End If
-                    Next
-                Catch ex As Exception
-
-                End Try
-                frmlabsimmain.Show()
                 Me.Dispose(False)
 
                 e.Cancel = stopservice
@@ -123,6 +108,5 @@ Public Class frmwirelessnetworkprop
     End Sub
 
     Private Sub frmwirelessnetworkprop_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        deviceused = "AP1"
     End Sub
 End Class
