@@ -124,6 +124,16 @@ Public Class frmlabsimulator1
         obj.ShowDialog()
     End Sub
 
+    Private Sub butflashcard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butflashcard.Click
+        If strhtmlpath <> "" And strhtmlpath <> "NA" Then
+            Dim frmhtmlflash As New frmhtmlflashcard(intsubqid)
+            frmhtmlflash.ShowDialog()
+        Else
+            Dim frmflash As New frmflashcard(intsubqid)
+            frmflash.ShowDialog()
+        End If
+    End Sub
+
     Private Sub butverify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butverify.Click
         gblnverify = True
     End Sub
@@ -170,7 +180,7 @@ Public Class frmlabsimulator1
             picdragdrop.SizeMode = PictureBoxSizeMode.AutoSize
             picdragdrop.Visible = True
             Dim strpath As String = objdatareaderdisplayfirstimage(0)
-            picdragdrop.Load(App_path() & "\" & objdatareaderdisplayfirstimage(0))
+            picdragdrop.Load(IO.Path.Combine(App_path(), objdatareaderdisplayfirstimage(0)))
 
             picdragdrop.Left = lblimgdragques(cntlblimgdrag - 1).Left
             picdragdrop.Top = lblimgdragques(cntlblimgdrag - 1).Top + lblimgdragques(cntlblimgdrag - 1).Height + 10
@@ -200,7 +210,7 @@ Public Class frmlabsimulator1
             piccorimg(i).BorderStyle = BorderStyle.None
             piccorimg(i).BackColor = Color.Transparent
             strpath = functoretcorimagepath(Qid)
-            piccorimg(i).Load(App_path() & "\" & strpath)
+            piccorimg(i).Load(IO.Path.Combine(App_path(), strpath))
             piccorimg(i).SizeMode = PictureBoxSizeMode.AutoSize
 
             Dim TempString1, TempString2 As String
@@ -701,7 +711,7 @@ Public Class frmlabsimulator1
 
     End Sub
 
-    Private Sub update_labcompleted()
+    Friend Shared Sub update_labcompleted()
         Dim skip_cmd As OleDbCommand
         If gstrlabprofile = "" Then
 
@@ -724,7 +734,7 @@ Public Class frmlabsimulator1
 
         End If
     End Sub
-    Private Function fetch_profindex()
+    Private Shared Function fetch_profindex()
         Dim cmd_fetchprofindex As OleDbCommand
         cmd_fetchprofindex = New OleDbCommand("select * from lab_profconfig where profname=?", con)
         cmd_fetchprofindex.Parameters.AddWithValue("@profname", gstrlabprofile)
@@ -836,7 +846,8 @@ Public Class frmlabsimulator1
            "Drag && Drop one end (End A) to the hard drive and other end (End B) to motherboard"
         lbltask2.Text = "Task2: Identify the SATA power cable from the following and " & vbCrLf & "Drag && Drop it to appropriate slot on the SATA hard drive"
         display_draganddropimagetypequesans()
-        procto_endisshowansverifyansbut()
+        procto_endisshowansverifyansbut(butshowans, butverify, butnext)
+        AddHandler Me.Resize, Sub() setscreenfordraganddropques()
     End Sub
     Private Sub display_draganddropimagetypequesans()
 
@@ -848,7 +859,7 @@ Public Class frmlabsimulator1
         End If
 
     End Sub
-    Private Sub procto_endisshowansverifyansbut()
+    Friend Shared Sub procto_endisshowansverifyansbut(ByVal butshowans As Button, ByVal butverify As Button, ByVal butnext As Button)
         Dim blnshowans, blnverifyans As Boolean
         If gstrlabprofile <> "" Then
             If gstrlabprofile <> "DefaultProfile" Then
@@ -936,7 +947,7 @@ Public Class frmlabsimulator1
             strhtmlpath = CStr(objdatareadershowans(2))
 
 
-            picdragdrop.Load(App_path() & "\" & objdatareadershowans(0))
+            picdragdrop.Load(IO.Path.Combine(App_path(), objdatareadershowans(0)))
 
 
             picdragdrop.SizeMode = PictureBoxSizeMode.AutoSize
@@ -1147,8 +1158,8 @@ Public Class frmlabsimulator1
         lblendb(i).Text = strq + "2)"
         lblendb(i).Font = New Font("Microsoft Sans Serif", 10, FontStyle.Regular)
 
-        picsubopt1(i).Load(App_path() & "\" & strimgpath)
-        picsubopt3(i).Load(App_path() & "\" & strimgpath)
+        picsubopt1(i).Load(IO.Path.Combine(App_path(), strimgpath))
+        picsubopt3(i).Load(IO.Path.Combine(App_path(), strimgpath))
 
         picsubopt1(i).Tag = intimgtag
         picsubopt3(i).Tag = intimgtag
@@ -1262,7 +1273,7 @@ Public Class frmlabsimulator1
         lblopt(i).Text = strq + ")"
         lblopt(i).Font = New Font("Microsoft Sans Serif", 10, FontStyle.Regular)
         lblopt(i).Visible = True
-        picsubopt2(i).Load(App_path() & "\" & strimgpath)
+        picsubopt2(i).Load(IO.Path.Combine(App_path(), strimgpath))
 
         picsubopt2(i).Tag = intimgtag
         panelques.Controls.Add(picsubopt2(i))
@@ -1298,6 +1309,8 @@ Public Class frmlabsimulator1
     Private Sub picsubopt1_mousedown(ByVal sender As Object, ByVal e As MouseEventArgs)
         Dim pb As PictureBox = CType(sender, PictureBox)
         pictag = 0
+        beginX = e.X
+        beginY = e.Y
         dragging = True
     End Sub
 
@@ -1321,6 +1334,8 @@ Public Class frmlabsimulator1
         Dim pb As PictureBox = CType(sender, PictureBox)
 
         pictag1 = 0
+        beginX = e.X
+        beginY = e.Y
         dragging = True
     End Sub
 
@@ -1344,6 +1359,8 @@ Public Class frmlabsimulator1
         Dim pb As PictureBox = CType(sender, PictureBox)
 
         pictag2 = 0
+        beginX = e.X
+        beginY = e.Y
         dragging = True
 
     End Sub
@@ -1478,31 +1495,31 @@ Public Class frmlabsimulator1
 
     Private Sub rot90horz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rot90horz.Click
         Dim ab As Bitmap
-        ab = picsubopt3(pictag2 - 1).Image
+        ab = CType(ContextMenuStrip1.SourceControl, PictureBox).Image
 
         If (ab IsNot Nothing) Then
             ab.RotateFlip(RotateFlipType.Rotate90FlipX)
-            picsubopt3(pictag2 - 1).Image = ab
+            CType(ContextMenuStrip1.SourceControl, PictureBox).Image = ab
         End If
     End Sub
 
     Private Sub rot90verthorz_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rot90verthorz.Click
         Dim ab As Bitmap
-        ab = picsubopt3(pictag2 - 1).Image
+        ab = CType(ContextMenuStrip1.SourceControl, PictureBox).Image
 
         If (ab IsNot Nothing) Then
             ab.RotateFlip(RotateFlipType.Rotate180FlipX)
-            picsubopt3(pictag2 - 1).Image = ab
+            CType(ContextMenuStrip1.SourceControl, PictureBox).Image = ab
         End If
     End Sub
 
     Private Sub rot90vertical_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles rot90vertical.Click
         Dim ab As Bitmap
-        ab = picsubopt3(pictag2 - 1).Image
+        ab = CType(ContextMenuStrip1.SourceControl, PictureBox).Image
 
         If (ab IsNot Nothing) Then
             ab.RotateFlip(RotateFlipType.Rotate270FlipX)
-            picsubopt3(pictag2 - 1).Image = ab
+            CType(ContextMenuStrip1.SourceControl, PictureBox).Image = ab
         End If
     End Sub
 
@@ -1659,7 +1676,7 @@ Public Class frmlabsimulator1
             picdragdrop.SizeMode = PictureBoxSizeMode.AutoSize
             picdragdrop.Visible = True
             Dim strpath As String = objdatareaderdisplayfirstimage(0)
-            picdragdrop.Load(App_path() & "\" & objdatareaderdisplayfirstimage(0))
+            picdragdrop.Load(IO.Path.Combine(App_path(), objdatareaderdisplayfirstimage(0)))
 
             picdragdrop.Left = lblimgdragques(cntlblimgdrag - 1).Left
             picdragdrop.Top = lblimgdragques(cntlblimgdrag - 1).Top + lblimgdragques(cntlblimgdrag - 1).Height + 10
@@ -1702,7 +1719,7 @@ Public Class frmlabsimulator1
                     piccorimg(i).BackColor = Color.Transparent
 
 
-                    piccorimg(i).Load(App_path() & "\" & strpath)
+                    piccorimg(i).Load(IO.Path.Combine(App_path(), strpath))
                     piccorimg(i).SizeMode = PictureBoxSizeMode.AutoSize
 
                     piccorimg(i).Top = ftop - 100

@@ -20,7 +20,7 @@ Public Class frmflashcard
         Select Case lab_type
             Case "DTI1"
                 fetchexplnfor_imagetyp1ques()
-            Case "DTI", "DTM", "DTM1"
+            Case "DTI", "DTM", "DTM1", "HS", "DTMI"
                 fetchexplanationfor_matchtypeques()
         End Select
 
@@ -39,7 +39,7 @@ Public Class frmflashcard
 
     End Sub
     Private Sub fetchexplnfor_imagetyp1ques()
-        Dim cmdfetchExpln As New OleDbCommand("select Expln from DragNDrop_Imagetype1qus where Qid=? and SubId=?", con)
+        Dim cmdfetchExpln As New OleDbCommand("select Expln from DragNDrop_Imagetype1qus where Qid=? and SubQID=?", con)
         ' OLE DB binds ? markers by position, so Qid must be added before SubId.
         cmdfetchExpln.Parameters.AddWithValue("?", lab_ind)
         cmdfetchExpln.Parameters.AddWithValue("?", inttmpval)

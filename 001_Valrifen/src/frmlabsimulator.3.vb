@@ -66,7 +66,7 @@ Partial Public Class frmlabsimulator
     End Sub
 
 
-    Private Sub butshowans_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butshowans_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butshowans.Click
         ' The button's BackColor is the show/hide state: Control means answers are hidden, Window
         ' means they are shown. Each click flips it and calls the matching show or restore routine
         ' for lab_type. Any other colour does nothing.
@@ -216,7 +216,7 @@ Partial Public Class frmlabsimulator
             ' Each option picture moves from panelques to panelimgcoord and loads its answer
             ' image. The pictures sit in one row at Top 5.
             panelques.Controls.Remove(picopt1(i))
-            picopt1(i).Load(App_path() & "\" & queansqueans(0))
+            picopt1(i).Load(IO.Path.Combine(App_path(), queansqueans(0)))
             panelimgcoord.Controls.Add(picopt1(i))
             picopt1(i).Parent = panelimgcoord
             picopt1(i).BringToFront()
@@ -252,7 +252,7 @@ Partial Public Class frmlabsimulator
             ' This reverses showans_dragdropimagematchtype. The question images move back to
             ' panelques in one row, 25 px below lblques.
             panelimgcoord.Controls.Remove(picopt1(i))
-            picopt1(i).Load(App_path() & "\" & queansqueans(0))
+            picopt1(i).Load(IO.Path.Combine(App_path(), queansqueans(0)))
             panelques.Controls.Add(picopt1(i))
             picopt1(i).Parent = panelques
             picopt1(i).BringToFront()
@@ -266,6 +266,8 @@ Partial Public Class frmlabsimulator
             i += 1
         End While
         queansqueans.Close()
+        ' The pictures are out of the answer area again, so are their slots.
+        ReDim dragarray1(UBound(dragarray1))
         If picdragdropcorans.Visible = True Then
             picdragdropcorans.Visible = False
         End If
@@ -337,7 +339,7 @@ Partial Public Class frmlabsimulator
         End If
         corcoord.Close()
 
-        Dim corimgpath As String = vbCrLf + vbCrLf
+        Dim corimgpath As String = ""
         Dim ctlname As String = "picdragdropcorans1"
         Dim ctltpe As String = "PictureBox"
 
@@ -484,7 +486,7 @@ Partial Public Class frmlabsimulator
     ''' The show-answer state and the verify flag are cleared before the prompt. They stay cleared
     ''' even when the user answers No.
     ''' </summary>
-    Private Sub butreset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butreset_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butreset.Click
         If butshowans.BackColor = Color.FromKnownColor(KnownColor.Window) Then
             butshowans.BackColor = Color.FromKnownColor(KnownColor.Control)
         End If
@@ -520,7 +522,7 @@ Partial Public Class frmlabsimulator
         End If
 
     End Sub
-    Private Sub butflashcard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butflashcard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butflashcard.Click
         If butshowans.BackColor = Color.FromKnownColor(KnownColor.Window) Then
             butshowans.BackColor = Color.FromKnownColor(KnownColor.Control)
         End If
@@ -537,13 +539,13 @@ Partial Public Class frmlabsimulator
 
     End Sub
 
-    Private Sub panelques_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub panelques_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles panelques.MouseEnter
         ' The panel takes focus on mouse enter because wheel events go to the focused control.
         ' Without this, panelques_MouseWheel would not fire.
         panelques.Focus()
     End Sub
 
-    Private Sub panelques_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
+    Private Sub panelques_MouseWheel(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles panelques.MouseWheel
         ' Each wheel notch moves the panel 2 units, held within Minimum and Maximum. A positive
         ' Delta scrolls up.
         If e.Delta > 0 Then
@@ -564,7 +566,7 @@ Partial Public Class frmlabsimulator
 
     End Sub
 
-    Private Sub butverify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub butverify_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butverify.Click
         ' gblnverify is set before saving so resize layout also places the review controls,
         ' lblcoransrev and picdragdropcorans.
         gblnverify = True

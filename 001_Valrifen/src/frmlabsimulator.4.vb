@@ -119,7 +119,7 @@ Partial Public Class frmlabsimulator
         dragtype2qus = functoret_dragmatchtypequescnt()
         dragtype2ans = functoret_dragmatchtypeanscnt()
 
-        If checkansfor_dragdropmatchtypeques() = False Then
+        If IIf(lab_type = "DTM1", checkansfor_dragdropmatchtype1ques(), checkansfor_dragdropmatchtypeques()) = False Then
             lblcoransrev = New Label()
             lblcoransrev.Visible = True
             lblcoransrev.AutoSize = True
@@ -304,7 +304,7 @@ Partial Public Class frmlabsimulator
 
 #End Region
 
-    Private Sub butlabmanual_Click(sender As Object, e As EventArgs)
+    Private Sub butlabmanual_Click(sender As Object, e As EventArgs) Handles butlabmanual.Click
         ' Undoes the Window-colour highlight on the show-answer button.
         If butshowans.BackColor = Color.FromKnownColor(KnownColor.Window) Then
             butshowans.BackColor = Color.FromKnownColor(KnownColor.Control)
@@ -354,7 +354,7 @@ Partial Public Class frmlabsimulator
         picdragdrop.Visible = True
         ' The reader stays open until the end of this method because imagepath is read here. If no
         ' DragNDrop_Imagepath row exists, this read throws.
-        picdragdrop.Image = Image.FromFile(My.Application.Info.DirectoryPath & "\" & rs.Item("imagepath"))
+        picdragdrop.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, rs.Item("imagepath")))
         strdrhsimagepath = rs.Item("imagepath")
         picdragdrop.SizeMode = PictureBoxSizeMode.AutoSize
 

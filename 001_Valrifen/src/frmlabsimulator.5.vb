@@ -431,7 +431,7 @@ Recheck:
             objrs.Read()
             ' CtlPath is relative to the application folder. Ordinal 7 is read by position from
             ' the same row.
-            picdragdrop.Image = Image.FromFile(My.Application.Info.DirectoryPath & "\" & objrs.Item("CtlPath"))
+            picdragdrop.Image = Image.FromFile(IO.Path.Combine(My.Application.Info.DirectoryPath, objrs.Item("CtlPath")))
             strdrhsimagepath = CStr(objrs.Item(7))
             picdragdrop.SizeMode = PictureBoxSizeMode.AutoSize
             ' The question image sits 10 pixels below the question label.
@@ -635,7 +635,7 @@ Recheck:
             pichsclk.Left = ctlleft
             pichsclk.Width = ctlwidth
             pichsclk.Height = ctlheight
-            pichsclk.Image = Image.FromFile(App_path & "\" & "incorrect.gif")
+            pichsclk.Image = Image.FromFile(IO.Path.Combine(App_path, "incorrect.gif"))
             ' AutoSize then resizes the marker to the gif, replacing the stored width and height.
             pichsclk.SizeMode = PictureBoxSizeMode.AutoSize
         End If

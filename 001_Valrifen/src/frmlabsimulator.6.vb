@@ -3,7 +3,7 @@ Imports System.Data.OleDb
 Partial Public Class frmlabsimulator
     Inherits System.Windows.Forms.Form
 
-    Private Sub panelimagedragansoption_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub panelimagedragansoption_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles panelimagedragansoption.MouseWheel
         ' Each wheel notch moves 2 units and is clamped to Minimum and Maximum, because setting
         ' Value outside that range throws.
         If e.Delta > 0 Then
@@ -20,7 +20,7 @@ Partial Public Class frmlabsimulator
             End If
         End If
     End Sub
-    Private Sub butnext_Click(sender As System.Object, e As System.EventArgs)
+    Private Sub butnext_Click(sender As System.Object, e As System.EventArgs) Handles butnext.Click
 
 
         'to save the answer for Dragdrop answer type1
@@ -40,7 +40,7 @@ Partial Public Class frmlabsimulator
                 Else
                     MsgBox("Answer is correct, Lab has been completed")
                     butnext.Enabled = False
-                    update_labcompleted()
+                    frmlabsimulator1.update_labcompleted()
                     Dim cmd_update As OleDbCommand
 
                     ' userans is set to yes only after the last sub-question is placed correctly.
@@ -83,7 +83,7 @@ Partial Public Class frmlabsimulator
         Dim ctlRightPicture As Single = Nothing
         Dim ctlbottomPicture As Single = Nothing
 
-        cmd_coord = New OleDbCommand("select * from DragNDrop_Imagetype1coord where Qid=" & lab_ind, con)
+        cmd_coord = New OleDbCommand("select * from DragNDrop_Imagetype1coord where Qid=" & lab_ind & " and SubQid=" & intsubqid, con)
         dr_coord = cmd_coord.ExecuteReader
         If dr_coord.HasRows Then
 
@@ -164,7 +164,7 @@ Partial Public Class frmlabsimulator
         Dim intcorimage As Integer = 0
 
         checkanscorfor_imagetype1 = False
-        cmd_check = New OleDbCommand("select * from DragNDrop_Imagetype1subqus where Qid=" & lab_ind & " and corimage=Yes", con)
+        cmd_check = New OleDbCommand("select * from DragNDrop_Imagetype1subqus where Qid=" & lab_ind & " and SubQid=" & intsubqid & " and corimage=Yes", con)
         dr_check = cmd_check.ExecuteReader
         If dr_check.HasRows Then
 
@@ -182,12 +182,12 @@ Partial Public Class frmlabsimulator
 
         End If
     End Function
-    Private Sub panelimgoptions_MouseEnter(sender As Object, e As EventArgs)
+    Private Sub panelimgoptions_MouseEnter(sender As Object, e As EventArgs) Handles panelimgoptions.MouseEnter
         ' Wheel messages go to the focused control, so the panel takes focus on hover to receive
         ' MouseWheel.
         panelimgoptions.Focus()
     End Sub
-    Private Sub panelimgoptions_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs)
+    Private Sub panelimgoptions_MouseWheel(sender As Object, e As System.Windows.Forms.MouseEventArgs) Handles panelimgoptions.MouseWheel
 
         If e.Delta > 0 Then
             If panelimgoptions.VerticalScroll.Value - 2 >= panelimgoptions.VerticalScroll.Minimum Then
@@ -232,7 +232,7 @@ Partial Public Class frmlabsimulator
                 picopt(i).Visible = True
                 Dim opt As String = dr_QFetch(0)
 
-                picopt(i).Load(App_path() & "\" & dr_QFetch(0))
+                picopt(i).Load(IO.Path.Combine(App_path(), dr_QFetch(0)))
 
                 Me.panelques.Controls.Add(picopt(i))
 
@@ -276,7 +276,7 @@ Partial Public Class frmlabsimulator
             picopt1(i).Visible = True
             picopt1(i).BackColor = Color.Transparent
             corimgpath = functoretcorimagepath(k)
-            picopt1(i).Load(App_path() & "\" & corimgpath)
+            picopt1(i).Load(IO.Path.Combine(App_path(), corimgpath))
             picopt1(i).SizeMode = PictureBoxSizeMode.AutoSize
 
             picopt1(i).Top = dr_check(2)
@@ -328,7 +328,7 @@ Partial Public Class frmlabsimulator
             panelcorimg(i).BorderStyle = BorderStyle.None
             panelcorimg(i).BackColor = Color.Transparent
             corimgpath = functoretcorimagepath(k)
-            panelcorimg(i).BackgroundImage = Image.FromFile(App_path() & "\" & corimgpath)
+            panelcorimg(i).BackgroundImage = Image.FromFile(IO.Path.Combine(App_path(), corimgpath))
             panelcorimg(i).BackgroundImageLayout = ImageLayout.None
             Dim bmpcorimg = DirectCast(panelcorimg(i).BackgroundImage, System.Drawing.Bitmap)
             If bmpcorimg IsNot Nothing Then
@@ -464,7 +464,7 @@ Partial Public Class frmlabsimulator
 
         proctodisp_dragdropimagetype1ques()
     End Sub
-    Private Sub picdragdrop_DoubleClick(sender As Object, e As System.EventArgs)
+    Private Sub picdragdrop_DoubleClick(sender As Object, e As System.EventArgs) Handles picdragdrop.DoubleClick
         ' Only lab types "DTI" and "DTI1" react to a double-click; any other type does nothing.
         If lab_type = "DTI" Then
             picdragdropcorans.Visible = False
@@ -500,7 +500,7 @@ Partial Public Class frmlabsimulator
 
         frmimgresize.ShowDialog()
     End Sub
-    Private Sub picdragdrop_MouseDown(sender As Object, e As MouseEventArgs)
+    Private Sub picdragdrop_MouseDown(sender As Object, e As MouseEventArgs) Handles picdragdrop.MouseDown
         If lab_type = "HS" Then
             If e.Button = MouseButtons.Left Then
                 pichsclk.Visible = True
@@ -514,7 +514,7 @@ Partial Public Class frmlabsimulator
                 pichsclk.BringToFront()
 
 
-                pichsclk.Image = Image.FromFile(App_path() & "\" & "hsicon.jpg")
+                pichsclk.Image = Image.FromFile(IO.Path.Combine(App_path(), "hsicon.jpg"))
                 pichsclk.SizeMode = PictureBoxSizeMode.AutoSize
 
                 ' The click is saved and judged on every left click, replacing the previous one.
@@ -594,11 +594,11 @@ Partial Public Class frmlabsimulator
         End If
         If (ctlleft >= ctlleftpanel And ctlleft <= ctlrightpanel) And (ctltop >= ctltoppanel And ctltop <= ctlbottompanel) Then
             ansstatushsclickslot = True
-            picdragdropcorans.Image = Image.FromFile(App_path() & "\" & "correct.gif")
+            picdragdropcorans.Image = Image.FromFile(IO.Path.Combine(App_path(), "correct.gif"))
 
         Else
             ansstatushsclickslot = False
-            picdragdropcorans.Image = Image.FromFile(App_path() & "\" & "incorrect.gif")
+            picdragdropcorans.Image = Image.FromFile(IO.Path.Combine(App_path(), "incorrect.gif"))
 
         End If
         ' The Boolean becomes the text True or False in the SQL. The update only reaches a row
@@ -659,11 +659,11 @@ Partial Public Class frmlabsimulator
         ' shows the result for (0,0).
         If (ctlleft >= ctlleftpanel And ctlleft <= ctlrightpanel) And (ctltop >= ctltoppanel And ctltop <= ctlbottompanel) Then
             ansstatushsclickslot = True
-            pichsclk.Image = Image.FromFile(App_path() & "\" & "correct.gif")
+            pichsclk.Image = Image.FromFile(IO.Path.Combine(App_path(), "correct.gif"))
 
         Else
             ansstatushsclickslot = False
-            pichsclk.Image = Image.FromFile(App_path() & "\" & "incorrect.gif")
+            pichsclk.Image = Image.FromFile(IO.Path.Combine(App_path(), "incorrect.gif"))
 
         End If
         cmd_insert = New OleDbCommand("update HsIconCoord set AnsCor=" & ansstatushsclickslot & " where Qid =" & lab_ind, con)

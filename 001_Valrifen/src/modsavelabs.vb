@@ -835,7 +835,7 @@ Module Modsavelabs
                             ' slot from ever matching, because checkansfor_dragdroptype1ques
                             ' grades only rows whose dispcoranssrno is not 0.
                             ' delete_labtype_entries resets AnsSel to the same 0.
-                            If lbldragans(intind).Text = "Placeholder" Then
+                            If lbldragans(intind).Text = "PlaceHolder" Then
                                 cmd = New OleDb.OleDbCommand("update DragNDrop_ImageType set AnsSel = 0 where QID=" & lab_ind & " and AnsSrNo=" & intind + 1, con)
                                 cmd.ExecuteNonQuery()
                             ElseIf strlabeltext = stranswer Then
