@@ -587,3 +587,71 @@ INSERT INTO labex_subtype (labind, labsubtype) VALUES
     (17, 'wu1'),
     (15, 'wu'),
     (18, 'w10');
+
+-- seed: issue 6 drag-and-drop and hotspot labs (frmlabsimulator, frmlabsimulator1)
+-- One lab of each type: 1 DTM, 2 DTM1, 3 DTI, 4 DTI1 (two sub-questions), 5 HS, 6 DTMI, 7 DTI2.
+-- Pictures are placeholders under labimages/ (paths relative to the programs' folder).
+UPDATE labex_expln SET labexpln = 'A DIMM is the memory module of a desktop, a SO-DIMM that of a laptop; ECC memory corrects single-bit errors.' WHERE labind = 1;
+UPDATE labex_expln SET labexpln = 'The video card drives the monitor, the sound card the speakers and the network card the LAN: fill the slots in that order.' WHERE labind = 2;
+UPDATE labex_expln SET labexpln = 'The keyboard sits at the top of the base, the touchpad below it and the battery at the bottom.' WHERE labind = 3;
+UPDATE labex_expln SET labexpln = 'The SIM card slot sits on the side of the phone, under a small cover.' WHERE labind = 5;
+UPDATE labex_expln SET labexpln = 'Put each picture in the slot of the cause it shows, in the order of the symptoms.' WHERE labind = 6;
+-- DTI2 shows its explanation as an HTML flash card.
+INSERT INTO tblhtmlfilepath (Qid, htmlfilepath) VALUES (7, 'flashcards/lab7.html');
+-- DTM: drop each question (left) on its answer (right).
+INSERT INTO DragNDrop_matchtype (QID, AnsSrno, Question, Answer, AnsCor, AnsSel, AnsRand, Quesctlvisible, AnsCtlVisible) VALUES
+    (1, 1, 'DIMM', 'Desktop memory module', 1, 0, 0, 1, 1),
+    (1, 2, 'SO-DIMM', 'Laptop memory module', 1, 0, 0, 1, 1),
+    (1, 3, 'ECC', 'Error-correcting memory', 1, 0, 0, 1, 1);
+-- DTM1: options on the left, blank slots on the right to fill in the order of Answer.
+INSERT INTO DragNDrop_matchtype1 (Qid, AnsInd, Question, Answer, AnsSel) VALUES
+    (2, 1, 'Sound card', 'Video card', NULL),
+    (2, 2, 'Network card', 'Sound card', NULL),
+    (2, 3, 'Video card', 'Network card', NULL);
+-- DTI: three slots on the exhibit; the fourth answer is a distractor.
+INSERT INTO DragNDrop_Imagepath (Qid, imagepath, QName) VALUES
+    (3, 'labimages/dti_exhibit.png', 'Drag each name to its part of the laptop.');
+INSERT INTO DragNdropimgcoord (Qid, CtlType, CtlVisible, CtlTop, CtlLeft, CtlWidth, CtlHeight) VALUES
+    (3, 'Label', 1, 20, 10, 90, 20),
+    (3, 'Label', 1, 70, 10, 90, 20),
+    (3, 'Label', 1, 120, 10, 90, 20);
+INSERT INTO DragNDrop_ImageType (QID, AnsSrNo, Answer, AnsSel, AnsRnd, Dispcoranssrno, AnsCtlVisible) VALUES
+    (3, 1, 'Keyboard', 0, 0, 1, 1),
+    (3, 2, 'Touchpad', 0, 0, 2, 1),
+    (3, 3, 'Battery', 0, 0, 3, 1),
+    (3, 4, 'Optical drive', 0, 0, 0, 1);
+-- DTI1: two sub-questions; ImgInd counts from 1 in each (the window finds picture ImgInd at
+-- position ImgInd-1); the box (top, left, right, bottom) is in the question panel's pixels.
+INSERT INTO DragNDrop_Imagetype1qus (imgpath, Expln, Qid, Subqus, SubQID, imgpathoriginal, userans) VALUES
+    ('labimages/dti1_exhibit1.png', 'The toner cartridge goes into the bay at the front of the laser printer.', 4, 'Drag the toner cartridge into the printer', 1, 'labimages/dti1_exhibit1.png', 0),
+    ('labimages/dti1_exhibit2.png', 'The fuser unit sits behind the drum, at the back of the printer.', 4, 'Drag the fuser unit into the printer', 2, 'labimages/dti1_exhibit2.png', 0);
+INSERT INTO DragNDrop_Imagetype1subqus (ImgInd, Imgpath, Qid, SubQid, corimage) VALUES
+    (1, 'labimages/dti1_toner.png', 4, 1, 1),
+    (2, 'labimages/dti1_ribbon.png', 4, 1, 0),
+    (1, 'labimages/dti1_fuser.png', 4, 2, 1),
+    (2, 'labimages/dti1_tray.png', 4, 2, 0);
+INSERT INTO DragNDrop_Imagetype1coord (Qid, SubQid, ctltop, ctlleft, ctlwidth, ctlheight) VALUES
+    (4, 1, 120, 60, 150, 200),
+    (4, 2, 120, 60, 150, 200);
+-- HS: the exhibit, and the right area (CtlWidth/CtlHeight = right/bottom edges).
+INSERT INTO HSImgCoord (CtlName, CtlType, CtlTop, CtlLeft, CtlWidth, CtlHeight, QID, CtlPath) VALUES
+    ('picdragdrop', 'PictureBox', 0, 0, 0, 0, 5, 'labimages/hs_exhibit.png'),
+    ('panelcorans', 'Panel', 40, 60, 120, 100, 5, '');
+-- DTMI: the pictures are shown in Qimgpath order and belong in the answer area in Aimgpath order.
+INSERT INTO DragNDrop_imagematchtype (Qid, ImgInd, Aimgpath, AnsSel, Qimgpath) VALUES
+    (6, 1, 'labimages/dtmi_b.png', 'NA', 'labimages/dtmi_c.png'),
+    (6, 2, 'labimages/dtmi_c.png', 'NA', 'labimages/dtmi_a.png'),
+    (6, 3, 'labimages/dtmi_a.png', 'NA', 'labimages/dtmi_b.png');
+-- DTI2 (the SATA cable lab; its tasks are in the window): data cable ends A and B, power cable.
+INSERT INTO DragNDrop_Imagetype2qus (imgpath, Expln, htmlpath, Qid, SubQID, Subqus, userans, Imgoriginalpath) VALUES
+    ('labimages/dti2_exhibit.png', 'NA', 'flashcards/lab7.html', 7, 1, 'Connect the SATA data cable', 0, 'labimages/dti2_exhibit.png'),
+    ('labimages/dti2_exhibit.png', 'NA', 'flashcards/lab7.html', 7, 2, 'Connect the SATA power cable', 0, 'labimages/dti2_exhibit.png');
+INSERT INTO DragNDrop_Imagetype2subqus (ImgInd, Imgpath, Qid, SubQid, subqtype, corimage, imgpathoriginal) VALUES
+    (1, 'labimages/dti2_sata_data.png', 7, 1, 'data', 1, 'labimages/dti2_sata_data.png'),
+    (2, 'labimages/dti2_ide_data.png', 7, 1, 'data', 0, 'labimages/dti2_ide_data.png'),
+    (1, 'labimages/dti2_sata_power.png', 7, 2, 'power', 1, 'labimages/dti2_sata_power.png'),
+    (2, 'labimages/dti2_molex.png', 7, 2, 'power', 0, 'labimages/dti2_molex.png');
+INSERT INTO DragNDrop_Imagetype2coord (Qid, SubQid, ctltop, ctlleft, Ctlwidth, ctlheight, ctlind) VALUES
+    (7, 1, '90', '10', '210', '240', 1),
+    (7, 1, '90', '10', '210', '240', 2),
+    (7, 2, '90', '10', '210', '240', 3);
