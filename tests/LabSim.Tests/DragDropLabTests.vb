@@ -65,12 +65,6 @@ Public Class DragDropLabTests
         Return seen
     End Function
 
-    Private Shared Function Sql(ByVal text As String) As Object
-        Dim cmd = con.CreateCommand()
-        cmd.CommandText = text
-        Return cmd.ExecuteScalar()
-    End Function
-
     Private Shared Function AnswerFile(ByVal ind As Integer) As String
         Return IO.File.ReadAllText(IO.Path.Combine(App_path(), "lab_conf", "aplus_" & ind & "-def.con"))
     End Function
@@ -91,7 +85,7 @@ Public Class DragDropLabTests
                    Ctl(Of Button)(f, "butverify").PerformClick()
                    Assert.Equal("Answers are correct", Ui.Messages.Last())
                    f.Close()
-                   Assert.Equal(1L, CLng(Sql("select lab_completed from labex_expln where labind=1")))
+                   Assert.True(CBool(TestDb.Scalar("select lab_completed from labex_expln where labind=1")))
                    Assert.Contains("dtm: 2:2:", AnswerFile(1))
                    f = OpenLab(1, "DTM")
                    Assert.Equal("SO-DIMM", lbldragtype2ans(1).Text)
@@ -140,7 +134,7 @@ Public Class DragDropLabTests
                    Assert.Equal(Color.FromArgb(255, 192, 192), lbldragtype2ans(0).BackColor)
                    Assert.True(Field(Of Label)(f, "lblcoransrev").Visible)
                    f.Close()
-                   Assert.Equal(0L, CLng(Sql("select lab_completed from labex_expln where labind=2")))
+                   Assert.False(CBool(TestDb.Scalar("select lab_completed from labex_expln where labind=2")))
                    Assert.Contains("dtm1: 1:Sound card", AnswerFile(2))
                    f = OpenLab(2, "DTM1")
                    Assert.Equal("Sound card", lbldragtype2ans(0).Text)
@@ -221,7 +215,7 @@ Public Class DragDropLabTests
                    butnext.PerformClick()
                    Assert.Equal("Answer is correct, Lab has been completed", Ui.Messages.Last())
                    f.Close()
-                   Assert.Equal(1L, CLng(Sql("select lab_completed from labex_expln where labind=4")))
+                   Assert.True(CBool(TestDb.Scalar("select lab_completed from labex_expln where labind=4")))
                    Assert.Contains("imagetype1userans : True:4", AnswerFile(4))
                    f = OpenLab(4, "DTI1")
                    Dim saved = Field(Of PictureBox())(f, "picopt")(0)
@@ -236,10 +230,10 @@ Public Class DragDropLabTests
                    TestDb.Fresh()
                    Dim f = OpenLab(4, "DTI1")
                    Ctl(Of Button)(f, "butshowans").PerformClick()
-                   Assert.Equal(1L, CLng(Sql("select userans from DragNDrop_Imagetype1qus where Qid=4 and SubQID=1")))
+                   Assert.True(CBool(TestDb.Scalar("select userans from DragNDrop_Imagetype1qus where Qid=4 and SubQID=1")))
                    Ui.Answers.Enqueue("Yes")
                    Ctl(Of Button)(f, "butreset").PerformClick()
-                   Assert.Equal(0L, CLng(Sql("select count(*) from DragNDrop_Imagetype1userans where Qid=4")))
+                   Assert.Equal(0L, CLng(TestDb.Scalar("select count(*) from DragNDrop_Imagetype1userans where Qid=4")))
                    Assert.True(Field(Of PictureBox())(f, "picopt")(0).Visible)
                    f.Close()
                End Sub)
@@ -255,7 +249,7 @@ Public Class DragDropLabTests
                    Dim pic = Ctl(Of PictureBox)(f, "picdragdrop")
                    Assert.Equal(200, pic.Image.Width)
                    Raise(pic, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 80, 50, 0))
-                   Assert.Equal(1L, CLng(Sql("select AnsCor from HsIconCoord where QID=5")))
+                   Assert.True(CBool(TestDb.Scalar("select AnsCor from HsIconCoord where QID=5")))
                    Ctl(Of Button)(f, "butverify").PerformClick()
                    Assert.Equal("Answers are correct", Ui.Messages.Last())
                    f.Close()
@@ -276,7 +270,7 @@ Public Class DragDropLabTests
                    Ctl(Of Button)(f, "butshowans").PerformClick()
                    Assert.True(Ctl(Of PictureBox)(f, "picdragdropcorans1").Visible)
                    f.Close()
-                   Assert.Equal(1L, CLng(Sql("select lab_completed from labex_expln where labind=5")))
+                   Assert.True(CBool(TestDb.Scalar("select lab_completed from labex_expln where labind=5")))
                    f = OpenLab(5, "HS")
                    Assert.True(Ctl(Of PictureBox)(f, "pichsclk").Visible)
                    f.Close()
@@ -300,13 +294,26 @@ Public Class DragDropLabTests
                    Ctl(Of Button)(f, "butverify").PerformClick()
                    Assert.Equal("Answers are correct", Ui.Messages.Last())
                    f.Close()
-                   Assert.Equal(1L, CLng(Sql("select lab_completed from labex_expln where labind=6")))
+                   Assert.True(CBool(TestDb.Scalar("select lab_completed from labex_expln where labind=6")))
                    f = OpenLab(6, "DTMI")
                    Assert.Equal(3, Ctl(Of Panel)(f, "panelimgcoord").Controls.Count)
                    Ui.Answers.Enqueue("Yes")
                    Ctl(Of Button)(f, "butreset").PerformClick()
                    Assert.Equal(0, Ctl(Of Panel)(f, "panelimgcoord").Controls.Count)
                    f.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub FeedbackLinkOpensTheFeedbackWindowAndExitCloses()
+        Ui.Run(Sub()
+                   TestDb.Fresh()
+                   Dim f = OpenLab(6, "DTMI")
+                   Dim fb = Modal(Of frmsendfeedback)(Sub() Raise(Ctl(Of Label)(f, "lblfeedback"), "OnClick", EventArgs.Empty))
+                   Assert.Equal("SE-A+Labsim : 6", Ctl(Of TextBox)(fb, "txtsubject").Text)
+                   Ctl(Of Button)(f, "butexit").PerformClick()
+                   Assert.True(f.IsDisposed)
+                   Assert.True(CBool(TestDb.Scalar("select last_attempted from labex_expln where labind=6")))
                End Sub)
     End Sub
 
@@ -335,7 +342,7 @@ Public Class DragDropLabTests
                    Ctl(Of Button)(f, "butnext").PerformClick()
                    Assert.Equal("Answer is correct, Lab has been completed", Ui.Messages.Last())
                    f.Close()
-                   Assert.Equal(1L, CLng(Sql("select lab_completed from labex_expln where labind=7")))
+                   Assert.True(CBool(TestDb.Scalar("select lab_completed from labex_expln where labind=7")))
                    Assert.Contains("imagetype2userans : True:7", AnswerFile(7))
                End Sub)
     End Sub
