@@ -78,8 +78,8 @@ Partial Public Class frmlabsimulator
         'TableLayoutPanel2 (the button bar)
         '
         Me.TableLayoutPanel2.ColumnCount = 8
-        For intcol As Integer = 1 To 8
-            Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, 12.5!))
+        For Each sngwidth As Single In New Single() {12.0!, 12.0!, 12.0!, 16.0!, 12.0!, 12.0!, 12.0!, 12.0!}
+            Me.TableLayoutPanel2.ColumnStyles.Add(New System.Windows.Forms.ColumnStyle(System.Windows.Forms.SizeType.Percent, sngwidth))
         Next
         Me.TableLayoutPanel2.Controls.Add(Me.butshowans, 0, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.butreset, 1, 0)
@@ -90,7 +90,9 @@ Partial Public Class frmlabsimulator
         Me.TableLayoutPanel2.Controls.Add(Me.lblfeedback, 6, 0)
         Me.TableLayoutPanel2.Controls.Add(Me.butexit, 7, 0)
         Me.TableLayoutPanel2.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.TableLayoutPanel2.Location = New System.Drawing.Point(3, 96)
         Me.TableLayoutPanel2.Name = "TableLayoutPanel2"
+        Me.TableLayoutPanel2.Size = New System.Drawing.Size(742, 39)
         Me.TableLayoutPanel2.RowCount = 1
         Me.TableLayoutPanel2.RowStyles.Add(New System.Windows.Forms.RowStyle(System.Windows.Forms.SizeType.Percent, 100.0!))
         Me.TableLayoutPanel2.TabIndex = 1
@@ -103,6 +105,7 @@ Partial Public Class frmlabsimulator
         setthe_barbutton(Me.butexit, "butexit", "Exit", 7)
         ' The show-answer state is read from this colour.
         Me.butshowans.BackColor = System.Drawing.SystemColors.Control
+        Me.butnext.Size = New System.Drawing.Size(116, 29)
         Me.butnext.Visible = False
         Me.butflashcard.Visible = False
         '
@@ -127,7 +130,9 @@ Partial Public Class frmlabsimulator
         Me.panelques.Controls.Add(Me.picdragdropcorans)
         Me.panelques.Controls.Add(Me.picdragdrop)
         Me.panelques.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.panelques.Location = New System.Drawing.Point(3, 141)
         Me.panelques.Name = "panelques"
+        Me.panelques.Size = New System.Drawing.Size(742, 532)
         Me.panelques.TabIndex = 2
         Me.panelques.Visible = False
         '
