@@ -50,8 +50,4 @@ Public Class frmdhcpserver
         Close()
     End Sub
 
-    ' The lab is graded for deviceused, this server, as its window closes.
-    Private Sub frmdhcpserver_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then save_labanswers()
-    End Sub
 End Class

@@ -64,8 +64,4 @@ Public Class frmipv4properties
         Close()
     End Sub
 
-    ' The lab is graded for deviceused, this device, as its window closes.
-    Private Sub frmipv4properties_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If e.CloseReason = CloseReason.UserClosing Then save_labanswers()
-    End Sub
 End Class
