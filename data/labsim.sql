@@ -587,3 +587,58 @@ INSERT INTO labex_subtype (labind, labsubtype) VALUES
     (17, 'wu1'),
     (15, 'wu'),
     (18, 'w10');
+
+-- seed: issue 8 control-panel labs (CP) and the Windows 7 lab (w7)
+-- uac (14) runs Valrifen's frmuseraccountsettings: one labex_subtype row per screen (layout file
+-- under cplabs\, the screenshot named in it), the create-account flow ("admin1").
+UPDATE labex_subtype SET expfilepath = 'cplabs\cp14_1.txt' WHERE labind = 14 AND labsubtype = 'uac';
+INSERT INTO labex_subtype (labind, labsubtype, labsubind, expfilepath) VALUES
+    (14, 'uac', 2, 'cplabs\cp14_2.txt'),
+    (14, 'uac', 3, 'cplabs\cp14_3.txt'),
+    (14, 'uac', 4, 'cplabs\cp14_4.txt'),
+    (14, 'uac', 5, 'cplabs\cp14_5.txt');
+-- The other CP labs run MiveMex's sim forms, opened with gintqid = lab_ind: their screens are
+-- tbl_sim1_expfilepath rows and their answer a tbl_sim1quesans row with qid = the lab's index.
+-- RD (12), ntfs (13) and wu (15) are frmwindows10labs' remote-desktop, disk-management and
+-- auto-update sub-labs, w10 (18) its refresh-rate sub-lab, alc (16) the lockout threshold,
+-- wu1 (17) the phone's Wi-Fi password.
+INSERT INTO tbl_sim1_expfilepath (qid, subqtype, subqid, expfilepath) VALUES
+    (12, 'w10', 1, 'cplabs\cp12_1.txt'),
+    (12, 'w10', 2, 'cplabs\cp12_2.txt'),
+    (13, 'w10', 1, 'cplabs\cp13_1.txt'),
+    (13, 'w10', 2, 'cplabs\cp13_2.txt'),
+    (13, 'w10', 3, 'cplabs\cp13_3.txt'),
+    (15, 'w10', 1, 'cplabs\cp15_1.txt'),
+    (15, 'w10', 2, 'cplabs\cp15_2.txt'),
+    (15, 'w10', 3, 'cplabs\cp15_3.txt'),
+    (16, 'alc', 1, 'cplabs\cp16_1.txt'),
+    (16, 'alc', 2, 'cplabs\cp16_2.txt'),
+    (16, 'alc', 3, 'cplabs\cp16_3.txt'),
+    (16, 'alc', 4, 'cplabs\cp16_4.txt'),
+    (16, 'alc', 5, 'cplabs\cp16_5.txt'),
+    (17, 'mapp', 1, 'cplabs\cp17_1.txt'),
+    (17, 'mapp', 2, 'cplabs\cp17_2.txt'),
+    (17, 'mapp', 3, 'cplabs\cp17_3.txt'),
+    (18, 'w10', 1, 'cplabs\cp18_1.txt'),
+    (18, 'w10', 2, 'cplabs\cp18_2.txt'),
+    (18, 'w10', 3, 'cplabs\cp18_3.txt');
+INSERT INTO tbl_sim1quesans (qid, subqtype, corans, subqtype1) VALUES
+    (12, 'w10', 'LABPC01', 'remotedesktop'),
+    (13, 'w10', 'DATA', 'ntfs'),
+    (15, 'w10', 'Automatic', 'autoupdate'),
+    (16, 'alc', '5', 'alc'),
+    (17, 'mapp', 'CorpWifi2024', 'wifi'),
+    (18, 'w10', '5', 'refreshrate');
+-- Modsavelabs grades every CP lab from labcpex_answers (expected answer against labuseranswers).
+INSERT INTO labcpex_answers (labind, labanswers, labsubtype, labsubtype1) VALUES
+    (12, 'LABPC01', 'RD', 'NA'),
+    (13, 'DATA', 'ntfs', 'NA'),
+    (14, 'admin1', 'uac', 'cruacc'),
+    (15, 'Automatic', 'wu', 'NA'),
+    (16, '5', 'alc', 'NA'),
+    (17, 'CorpWifi2024', 'wu1', 'NA'),
+    (18, '5', 'w10', 'NA');
+-- w7 (11): frmwindows7features asks which device uses the driver file devname; devvalue is the
+-- right device, userans the learner's choice.
+INSERT INTO waptypeques (labind, devname, devtype, devvalue, devfldtype) VALUES
+    (11, 'jgdkm32.sys', 'w7', 'Intel(R) HD Graphics', 'device');

@@ -58,20 +58,6 @@ Public Class Frmcmdprompt
     Inherits Form
 End Class
 
-' --- issue 8 (control-panel and Windows 7 labs) ---
-Public Class frmwindows7features
-    Inherits Form
-End Class
-Public Class frmremotedesktop
-    Inherits Form
-End Class
-Public Class frmntfs1
-    Inherits Form
-End Class
-Public Class frmwindowsupdates
-    Inherits Form
-End Class
-
 ' --- issue 9 (profiles) ---
 Public Class frmuserlogin
     Inherits Form

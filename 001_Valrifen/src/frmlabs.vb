@@ -485,6 +485,8 @@ Public Class frmlabs
                 frc.Show()
                 frm_load_labs = True
             Case "CP"
+                ' MiveMex's sim forms (alc, wu1, w10 and its sub-labs) key on gintqid.
+                gintqid = lab_ind
                 slabtype = functoret_labsubtype()
                 Select Case slabtype
                     Case "RD"

@@ -309,7 +309,7 @@ Public Class frmuseraccountsettings
             strimg = fetchans1.Item(7)
         End If
         fetchans1.Close()
-        picuseraccount.Load(App_path() & "\" & strimg)
+        picuseraccount.Load(IO.Path.Combine(App_path(), strimg))
     End Sub
 
     ''' <summary>
@@ -548,19 +548,19 @@ Public Class frmuseraccountsettings
         If clkeddevname = "uac5" Then
             System.Threading.Thread.Sleep(1000)
             fetch_uac5butcoordinates()
-            picuac.Load(App_path() & "\" & "uac7_1.jpg")
+            picuac.Load(IO.Path.Combine(App_path(), "uac7_1.jpg"))
         End If
 
         If clkeddevname = "uac6" Then
             System.Threading.Thread.Sleep(1000)
             fetch_uac6butcoordinates()
-            picuac.Load(App_path() & "\" & "uac7_2.jpg")
+            picuac.Load(IO.Path.Combine(App_path(), "uac7_2.jpg"))
         End If
 
         If clkeddevname = "uac7" Then
             System.Threading.Thread.Sleep(1000)
             fetch_uac7butcoordinates()
-            picuac.Load(App_path() & "\" & "uac7_3.jpg")
+            picuac.Load(IO.Path.Combine(App_path(), "uac7_3.jpg"))
         End If
 
         If clkeddevname = "uac8" Then
@@ -781,7 +781,7 @@ Public Class frmuseraccountsettings
         reader.Close()
         picuac.Left = ctlleftpos
         picuac.Top = ctltoppos
-        picuac.Load(App_path() & "\" & "uac7_1.jpg")
+        picuac.Load(IO.Path.Combine(App_path(), "uac7_1.jpg"))
         picuac.BringToFront()
 
     End Sub
@@ -1831,6 +1831,9 @@ Public Class frmuseraccountsettings
             ElseIf strlabsubtypetext = "chuactype" Then
                 butuac1.Top = 31
                 butuac1.Left = 5
+                lblacctype.Visible = True
+                fetch_acctype_lablecoordinates("chuactypel1")
+                fetch_ansselectedfor_acctype()
             Else
                 butuac1.Top = 35
                 butuac1.Left = 9

@@ -420,6 +420,8 @@ Public Class frmviewandloadlab
                 frm_load_labs = True
             ' "CP" labs pick their screen from labex_subtype instead of labtype.
             Case "CP"
+                ' MiveMex's sim forms (alc, wu1, w10 and its sub-labs) key on gintqid.
+                gintqid = lab_ind
                 labsubtyp = functoret_labsubtype()
                 Select Case labsubtyp
                     Case "RD"

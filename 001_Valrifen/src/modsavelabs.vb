@@ -625,6 +625,18 @@ Module Modsavelabs
         Dim reader As OleDb.OleDbDataReader
         Dim strcorans As String = ""
         Dim struserans As String = ""
+        ' MiveMex's sim forms (the alc, wu1 and w10 labs) store the answer in tbl_sim1quesans under
+        ' qid = lab_ind; it becomes the lab's labuseranswers, which this check and the file read.
+        cmd = New OleDb.OleDbCommand("select userans from tbl_sim1quesans where qid=?", con)
+        cmd.Parameters.AddWithValue("?", lab_ind)
+        reader = cmd.ExecuteReader
+        If reader.Read() Then
+            cmd = New OleDb.OleDbCommand("update labcpex_answers set labuseranswers=? where labind=?", con)
+            cmd.Parameters.AddWithValue("?", CStr(reader(0)))
+            cmd.Parameters.AddWithValue("?", lab_ind)
+            cmd.ExecuteNonQuery()
+        End If
+        reader.Close()
         cmd = New OleDb.OleDbCommand("select * from labcpex_answers where labind=" & lab_ind, con)
         reader = cmd.ExecuteReader
         If reader.HasRows Then
@@ -2878,6 +2890,7 @@ Module Modsavelabs
     ''' <summary>Clears the user's answers of every control-panel lab.</summary>
     Public Sub del_cptable_entry()
         Call New OleDb.OleDbCommand("update labcpex_answers set labuseranswers='NA'", con).ExecuteNonQuery()
+        Call New OleDb.OleDbCommand("update tbl_sim1quesans set userans='NA' where qid in (select labind from labcpex_answers)", con).ExecuteNonQuery()
     End Sub
     ''' <summary>Clears the answers of every lab, by its type.</summary>
     Public Sub delete_tableentry()
