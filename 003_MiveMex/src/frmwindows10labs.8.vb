@@ -267,7 +267,7 @@ Partial Public Class frmwindows10labs
 
         If dr.HasRows Then
             dr.Read()
-            labans = dr(2)
+            labans = dr(4)
         End If
 
         dr.Close()
