@@ -34,25 +34,21 @@ Public Class ControlPanelLabTests
                    Try
                        answer(LoadLab(Of T)(labname), wrong)
                        Dim f = LoadLab(Of T)(labname)
-                       Assert.Equal("True/False", Graded(labind))
+                       Assert.Equal("1/0", Graded(labind))
                        answer(f, right)
                        f = LoadLab(Of T)(labname)
-                       Assert.Equal("True/True", Graded(labind))
+                       Assert.Equal("1/1", Graded(labind))
                        Assert.Contains(right, shown(f))
                    Finally
                        Ui.CloseAll()
                        lab_ind = 0
+                       lab_name = ""
                    End Try
                End Sub)
     End Sub
 
     Private Function Graded(ByVal labind As Integer) As String
-        Dim cmd = con.CreateCommand()
-        cmd.CommandText = "select last_attempted, lab_completed from labex_expln where labind=" & labind
-        Using dr = cmd.ExecuteReader()
-            dr.Read()
-            Return CBool(dr(0)) & "/" & CBool(dr(1))
-        End Using
+        Return CStr(TestDb.Scalar("select last_attempted || '/' || lab_completed from labex_expln where labind=" & labind))
     End Function
 
     Private Function Ctl(ByVal f As Form, ByVal name As String) As Control
