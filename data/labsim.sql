@@ -656,7 +656,6 @@ INSERT INTO DragNDrop_Imagetype2coord (Qid, SubQid, ctltop, ctlleft, Ctlwidth, c
     (7, 1, '90', '10', '210', '240', 2),
     (7, 2, '90', '10', '210', '240', 3);
 
-<<<<<<< ours
 -- seed: issue 7 network labs (WAP, WAP1, WAP2)
 -- devcoord: the diagram picture (PictureBox row, CtlPath = ord 6) and one Panel row per device,
 -- hit box 100x100 from CtlLeft/CtlTop, devname = ord 8, devcat = ord 10. The WAP lab has no
@@ -740,4 +739,3 @@ INSERT INTO labcpex_answers (labind, labanswers, labsubtype, labsubtype1) VALUES
 -- right device, userans the learner's choice.
 INSERT INTO waptypeques (labind, devname, devtype, devvalue, devfldtype) VALUES
     (11, 'jgdkm32.sys', 'w7', 'Intel(R) HD Graphics', 'device');
->>>>>>> theirs
