@@ -739,3 +739,42 @@ INSERT INTO labcpex_answers (labind, labanswers, labsubtype, labsubtype1) VALUES
 -- right device, userans the learner's choice.
 INSERT INTO waptypeques (labind, devname, devtype, devvalue, devfldtype) VALUES
     (11, 'jgdkm32.sys', 'w7', 'Intel(R) HD Graphics', 'device');
+
+-- seed: issue 8 the other user-account flows
+-- frmuseraccountsettings runs whichever flow the lab's screens hold: the region names of its
+-- layout files (chpass*, chuactype*, deluac*, uac*) choose the handler, labcpex_answers.labsubtype1
+-- only places the back arrow ('chuactype' also shows the account type label). Each lab: desktop
+-- (1), Control Panel (2), User Accounts (3), then the flow's own screens.
+-- 19 change password (current "lanmelios", new "lanmelio"), 20 account type (Administrator),
+-- 21 delete account ("removed"), 22 UAC slider (knob "Top#Left" at the uac6 stop: 34#64).
+INSERT INTO labex_expln (labind, labqus, labtype, labbookmark) VALUES
+    (19, 'Change a user account password', 'CP', 'lab19'),
+    (20, 'Change a user account type', 'CP', 'lab20'),
+    (21, 'Delete a user account', 'CP', 'lab21'),
+    (22, 'User Account Control settings', 'CP', 'lab22');
+INSERT INTO labex_subtype (labind, labsubtype, labsubind, expfilepath) VALUES
+    (19, 'uac', 1, 'cplabs\cp19_1.txt'),
+    (19, 'uac', 2, 'cplabs\cp19_2.txt'),
+    (19, 'uac', 3, 'cplabs\cp19_3.txt'),
+    (19, 'uac', 4, 'cplabs\cp19_4.txt'),
+    (20, 'uac', 1, 'cplabs\cp20_1.txt'),
+    (20, 'uac', 2, 'cplabs\cp20_2.txt'),
+    (20, 'uac', 3, 'cplabs\cp20_3.txt'),
+    (20, 'uac', 4, 'cplabs\cp20_4.txt'),
+    (20, 'uac', 5, 'cplabs\cp20_5.txt'),
+    (21, 'uac', 1, 'cplabs\cp21_1.txt'),
+    (21, 'uac', 2, 'cplabs\cp21_2.txt'),
+    (21, 'uac', 3, 'cplabs\cp21_3.txt'),
+    (21, 'uac', 4, 'cplabs\cp21_4.txt'),
+    (21, 'uac', 5, 'cplabs\cp21_5.txt'),
+    (21, 'uac', 6, 'cplabs\cp21_6.txt'),
+    (21, 'uac', 7, 'cplabs\cp21_7.txt'),
+    (22, 'uac', 1, 'cplabs\cp22_1.txt'),
+    (22, 'uac', 2, 'cplabs\cp22_2.txt'),
+    (22, 'uac', 3, 'cplabs\cp22_3.txt'),
+    (22, 'uac', 4, 'cplabs\cp22_4.txt');
+INSERT INTO labcpex_answers (labind, labanswers, labsubtype, labsubtype1) VALUES
+    (19, 'lanmelios#lanmelio#lanmelio', 'uac', 'chpass'),
+    (20, 'admin', 'uac', 'chuactype'),
+    (21, 'removed', 'uac', 'deluac'),
+    (22, '34#64', 'uac', 'uac');

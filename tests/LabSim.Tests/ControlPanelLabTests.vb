@@ -147,6 +147,72 @@ Public Class ControlPanelLabTests
                                           End Function)
     End Sub
 
+    ''' <summary>The answer the reopened user-account window read back from the lab's answer file.</summary>
+    Private Function Stored(ByVal labind As Integer) As String
+        Return CStr(TestDb.Scalar("select labuseranswers from labcpex_answers where labind=" & labind))
+    End Function
+
+    <Fact>
+    Public Sub ChangePasswordLab()
+        RunLab(Of frmuseraccountsettings)("Change a user account password", 19, "wrongpw", "lanmelio",
+                                          Sub(f, v)
+                                              Enter(f, "txtsearch", "user accounts")
+                                              Click(f, "picuseraccount", "chpass3")
+                                              Ctl(f, "txtcurrentpass").Text = "lanmelios"
+                                              Ctl(f, "txtnewpassword").Text = v
+                                              Ctl(f, "txtconfirmnewpass").Text = v
+                                              Click(f, "picuseraccount", "chpass8")
+                                          End Sub,
+                                          Function(f) Stored(19))
+    End Sub
+
+    <Fact>
+    Public Sub AccountTypeLab()
+        RunLab(Of frmuseraccountsettings)("Change a user account type", 20, "Standard User", "Administrator",
+                                          Sub(f, v)
+                                              Enter(f, "txtsearch", "user accounts")
+                                              Click(f, "picuseraccount", "chuactype3")
+                                              Click(f, "picuseraccount", "chuactype5")
+                                              CType(Ctl(f, If(v = "Administrator", "rdoadmin", "rdostduser")), RadioButton).Checked = True
+                                              Click(f, "picuseraccount", "chuactype9")
+                                          End Sub,
+                                          Function(f)
+                                              Enter(f, "txtsearch", "user accounts")
+                                              Return Ctl(f, "lblacctype").Text
+                                          End Function)
+    End Sub
+
+    <Fact>
+    Public Sub DeleteAccountLab()
+        RunLab(Of frmuseraccountsettings)("Delete a user account", 21, "cancel", "removed",
+                                          Sub(f, v)
+                                              Enter(f, "txtsearch", "user accounts")
+                                              For Each r In {"deluac3", "deluac5", "deluac7", If(v = "removed", "deluac11", "deluac12")}
+                                                  Click(f, "picuseraccount", r)
+                                              Next
+                                          End Sub,
+                                          Function(f) Stored(21))
+    End Sub
+
+    <Fact>
+    Public Sub UacSliderLab()
+        Dim toslider = Sub(f As frmuseraccountsettings)
+                           Enter(f, "txtsearch", "user accounts")
+                           Click(f, "picuseraccount", "uac3")
+                       End Sub
+        RunLab(Of frmuseraccountsettings)("User Account Control settings", 22, "uac5", "uac6",
+                                          Sub(f, v)
+                                              toslider(f)
+                                              Click(f, "picuseraccount", v)
+                                              Click(f, "picuseraccount", "uac8")
+                                          End Sub,
+                                          Function(f)
+                                              toslider(f)
+                                              Dim knob = Ctl(f, "butuac")
+                                              Return CStr(TestDb.Scalar("select devname from netdgm_devcoord where CtlTop=" & knob.Top & " and CtlLeft=" & knob.Left))
+                                          End Function)
+    End Sub
+
     <Fact>
     Public Sub WindowsUpdateLab()
         Dim toservice = Sub(f As frmwindowsupdates)
