@@ -72,16 +72,6 @@ Public Class frmwindowsupdates
     Inherits Form
 End Class
 
-' --- issue 9 (profiles) ---
-Public Class frmuserlogin
-    Inherits Form
-    Public Sub New(ByVal mode As String)
-    End Sub
-End Class
-Public Class frmselectprofiles
-    Inherits Form
-End Class
-
 ' --- issue 4 (help) ---
 Public Class frmhelpregister
     Inherits Form
