@@ -1,0 +1,242 @@
+Imports System.Drawing
+Imports System.Reflection
+Imports MiveMex
+Imports Valrifen
+
+''' <summary>
+''' Lab profiles, driven from the labs window as the program opens it (the default frmlabsimmain,
+''' Start Labsim, then frmlabs' menus): Lab Configuration > Add / Edit-Delete (frmuserlogin, then
+''' frmlabconfiguration) and Lab Profiles > Select Profiles (frmselectprofiles).
+''' </summary>
+Public Class ProfileTests
+    Private Const Memory As String = "Install memory modules"
+    Private Const Cards As String = "Match the expansion cards"
+    Private Const Printer As String = "Printer parts and their functions"
+    Private failure As Exception
+
+    <Fact>
+    Public Sub SignInRefusesEmptyNameAndOpensConfigurationInItsMode()
+        Ui.Run(Sub()
+                   Dim labs = OpenLabs()
+                   Dim shown As Boolean
+                   WhenShown(Of frmuserlogin)(Sub(f)
+                                                  Click(f, "butlogin")
+                                                  shown = f.Visible
+                                                  Field(f, "txtusername").Text = "teacher"
+                                                  Field(f, "txtpassword").Text = "pw"
+                                                  Click(f, "butlogin")
+                                              End Sub)
+                   ClickMenu(labs, "mnueditlabprof")
+                   Assert.True(shown)
+                   Assert.Contains("Please enter user name and password", Ui.Messages)
+                   Dim conf = Ui.OpenForm(Of frmlabconfiguration)()
+                   Assert.True(Field(conf, "butdelete").Visible)
+                   Assert.False(Field(conf, "butadd").Visible)
+                   Assert.True(Modsavelabs("blnconfiglabopen"))
+                   ClickMenu(labs, "mnuloadlab")
+                   Assert.Equal("Please close the Lab Configuration window", Ui.Messages.Last())
+                   conf.Close()
+                   Assert.False(Modsavelabs("blnconfiglabopen"))
+                   Ui.CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub AddedProfileIsSelectedAndGreysItsDisabledLabs()
+        Ui.Run(Sub()
+                   Dim labs = OpenLabs()
+                   AddProfile(labs, "Evening", False, {Memory, Printer})
+                   Assert.Equal(16L, Scalar("select count(*) from lab_conf c, lab_profconfig p where c.profind=p.profind and p.profname='Evening'"))
+                   SelectProfile(labs, "Evening")
+                   Assert.Equal(Color.DarkGray, Node(labs, Memory).ForeColor)
+                   Assert.Equal(Color.Black, Node(labs, Cards).ForeColor)
+                   Assert.Equal("disabled", Node(labs, "Printers").Tag)
+                   Assert.NotEqual("disabled", Node(labs, "PC Hardware").Tag)
+                   Assert.Equal({False, False}, ViewAndLoad(labs, Memory))
+                   ' viewlab off: the lab can be loaded but not viewed.
+                   Assert.Equal({True, False}, ViewAndLoad(labs, Cards))
+                   Ui.CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub EditedProfileChangesItsLabsAndViewLab()
+        Ui.Run(Sub()
+                   Dim labs = OpenLabs()
+                   AddProfile(labs, "Morning", True, {Memory})
+                   SelectProfile(labs, "Morning")
+                   Assert.Equal({True, True}, ViewAndLoad(labs, Cards))
+                   Dim conf = SignIn(labs, "mnueditlabprof")
+                   CType(Field(conf, "cmbprofiles"), ComboBox).SelectedItem = "Morning"
+                   Assert.False(LabNode(conf, Memory).Checked)
+                   LabNode(conf, Memory).Checked = True
+                   LabNode(conf, Cards).Checked = False
+                   CType(Field(conf, "chkviewlab"), CheckBox).Checked = False
+                   Click(conf, "butsave")
+                   conf.Close()
+                   Ui.Pump(100)
+                   labs.Activate()
+                   Ui.Pump(100)
+                   Assert.Equal(Color.Black, Node(labs, Memory).ForeColor)
+                   Assert.Equal(Color.DarkGray, Node(labs, Cards).ForeColor)
+                   Assert.Equal({True, False}, ViewAndLoad(labs, Memory))
+                   Ui.CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub DeletedProfileGoesWithItsRowsAndTheTreeReturnsToDefault()
+        Ui.Run(Sub()
+                   Dim labs = OpenLabs()
+                   AddProfile(labs, "Weekend", True, {Memory})
+                   SelectProfile(labs, "Weekend")
+                   Dim conf = SignIn(labs, "mnueditlabprof")
+                   CType(Field(conf, "cmbprofiles"), ComboBox).SelectedItem = "Weekend"
+                   Ui.Answers.Enqueue("Yes")
+                   Click(conf, "butdelete")
+                   conf.Close()
+                   Ui.Pump(100)
+                   labs.Activate()
+                   Ui.Pump(100)
+                   Assert.Equal(0L, Scalar("select count(*) from lab_profconfig where profname='Weekend'"))
+                   Assert.Equal(0L, Scalar("select count(*) from lab_conf"))
+                   Assert.Equal(Color.Black, Node(labs, Memory).ForeColor)
+                   Dim names As New List(Of String)
+                   WhenShown(Of frmselectprofiles)(Sub(f)
+                                                       names.AddRange(CType(Field(f, "cmbprofiles"), ComboBox).Items.Cast(Of String))
+                                                       f.Close()
+                                                   End Sub)
+                   ClickMenu(labs, "mnuselectprofiles")
+                   Assert.Equal({"DefaultProfile"}, names)
+                   Ui.CloseAll()
+               End Sub)
+    End Sub
+
+    ' ---- helpers: the labs window as the program opens it, and its menus ----
+
+    Private Function OpenLabs() As frmlabs
+        failure = Nothing
+        TestDb.Fresh()
+        For Each f In IO.Directory.GetFiles(IO.Path.Combine(App_path(), "lab_conf"), "aplus_*")
+            IO.File.Delete(f)
+        Next
+        Dim t = GetType(frmlabsimmain).Assembly.GetType("Valrifen.My.MyProject")
+        Dim forms = t.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
+        Dim main As Form = forms.GetType().GetProperty("frmlabsimmain").GetValue(forms)
+        main.Show()
+        Ui.Pump(100)
+        Click(main, "butlabmanual")
+        Ui.Pump(200)
+        Return Ui.OpenForm(Of frmlabs)()
+    End Function
+
+    Private Function SignIn(ByVal labs As frmlabs, ByVal menu As String) As frmlabconfiguration
+        WhenShown(Of frmuserlogin)(Sub(f)
+                                       Field(f, "txtusername").Text = "teacher"
+                                       Field(f, "txtpassword").Text = "pw"
+                                       Click(f, "butlogin")
+                                   End Sub)
+        ClickMenu(labs, menu)
+        Ui.Pump(100)
+        Return Ui.OpenForm(Of frmlabconfiguration)()
+    End Function
+
+    ''' <summary>Adds a profile with show answer and verify off and the given labs disabled.</summary>
+    Private Sub AddProfile(ByVal labs As frmlabs, ByVal name As String, ByVal viewlab As Boolean, ByVal disabled As String())
+        Dim conf = SignIn(labs, "mnuaddlabprof")
+        Field(conf, "txtprofname").Text = name
+        CType(Field(conf, "chkshowanswer"), CheckBox).Checked = False
+        CType(Field(conf, "chkverifyans"), CheckBox).Checked = False
+        CType(Field(conf, "chkviewlab"), CheckBox).Checked = viewlab
+        For Each lab In disabled
+            LabNode(conf, lab).Checked = False
+        Next
+        Click(conf, "butadd")
+        Ui.Pump(100)
+    End Sub
+
+    Private Sub SelectProfile(ByVal labs As frmlabs, ByVal name As String)
+        WhenShown(Of frmselectprofiles)(Sub(f)
+                                            CType(Field(f, "cmbprofiles"), ComboBox).SelectedItem = name
+                                            Click(f, "butok")
+                                        End Sub)
+        ClickMenu(labs, "mnuselectprofiles")
+        Ui.Pump(100)
+        labs.Activate()
+        Ui.Pump(100)
+    End Sub
+
+    ''' <summary>Left-clicks the lab in the tree; gives Load Lab's and View Lab's Enabled.</summary>
+    Private Function ViewAndLoad(ByVal labs As frmlabs, ByVal lab As String) As Boolean()
+        Dim result As Boolean() = Nothing
+        WhenShown(Of frmviewandloadlab)(Sub(f)
+                                            result = {Field(f, "butloadlab").Enabled, Field(f, "butviewlab").Enabled}
+                                            Click(f, "butcancel")
+                                        End Sub)
+        Dim labnode As TreeNode = Node(labs, lab)
+        GetType(frmlabs).GetMethod("trlabexercise_NodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(labs, {labnode.TreeView, New TreeNodeMouseClickEventArgs(labnode, MouseButtons.Left, 1, 0, 0)})
+        Return result
+    End Function
+
+    ''' <summary>Runs act on the form of type T once it shows (inside its modal loop, if modal).</summary>
+    Private Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
+        Dim timer As New Timer With {.Interval = 50}
+        AddHandler timer.Tick, Sub()
+                                   Dim f = Ui.OpenForm(Of T)()
+                                   If f Is Nothing OrElse Not f.Visible Then Return
+                                   timer.Dispose()
+                                   Try
+                                       act(f)
+                                   Catch ex As Exception
+                                       failure = ex
+                                       f.Close()
+                                   End Try
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Private Sub ClickMenu(ByVal f As Form, ByVal name As String)
+        Dim items = f.Controls.OfType(Of MenuStrip)().SelectMany(Function(m) m.Items.Cast(Of ToolStripItem)()).ToList()
+        Dim i = 0
+        While i < items.Count
+            If TypeOf items(i) Is ToolStripMenuItem Then items.AddRange(CType(items(i), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)())
+            i += 1
+        End While
+        Dim item = items.FirstOrDefault(Function(m) m.Name = name)
+        If item IsNot Nothing Then
+            item.PerformClick()
+        Else
+            GetType(frmlabs).GetMethod(name & "_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
+        End If
+        If failure IsNot Nothing Then Throw failure
+    End Sub
+
+    Private Function Field(ByVal f As Form, ByVal name As String) As Control
+        Return f.Controls.Find(name, True).Single()
+    End Function
+
+    Private Sub Click(ByVal f As Form, ByVal name As String)
+        CType(Field(f, name), Button).PerformClick()
+    End Sub
+
+    Private Function Node(ByVal labs As frmlabs, ByVal text As String) As TreeNode
+        Return AllNodes(CType(Field(labs, "trlabexercise"), TreeView)).First(Function(n) Trim(n.Text) = text)
+    End Function
+
+    Private Function LabNode(ByVal conf As frmlabconfiguration, ByVal text As String) As TreeNode
+        Return AllNodes(CType(Field(conf, "trlabs"), TreeView)).First(Function(n) n.Text = text)
+    End Function
+
+    Private Function AllNodes(ByVal tree As TreeView) As IEnumerable(Of TreeNode)
+        Return tree.Nodes.Cast(Of TreeNode)().SelectMany(Function(s) {s}.Concat(s.Nodes.Cast(Of TreeNode)()))
+    End Function
+
+    ''' <summary>A field of Valrifen's Modsavelabs (a Friend module).</summary>
+    Private Function Modsavelabs(ByVal name As String) As Object
+        Return GetType(frmlabs).Assembly.GetType("Valrifen.Modsavelabs").GetField(name).GetValue(Nothing)
+    End Function
+
+    Private Function Scalar(ByVal sql As String) As Object
+        Return New Data.OleDb.OleDbCommand(sql, con).ExecuteScalar()
+    End Function
+End Class
