@@ -9,6 +9,7 @@ Imports Valrifen
 ''' frmlabconfiguration) and Lab Profiles > Select Profiles (frmselectprofiles).
 ''' </summary>
 Public Class ProfileTests
+    Implements IDisposable
     Private Const Memory As String = "Install memory modules"
     Private Const Cards As String = "Match the expansion cards"
     Private Const Printer As String = "Printer parts and their functions"
@@ -37,7 +38,6 @@ Public Class ProfileTests
                    Assert.Equal("Please close the Lab Configuration window", Ui.Messages.Last())
                    conf.Close()
                    Assert.False(Modsavelabs("blnconfiglabopen"))
-                   Ui.CloseAll()
                End Sub)
     End Sub
 
@@ -55,7 +55,6 @@ Public Class ProfileTests
                    Assert.Equal({False, False}, ViewAndLoad(labs, Memory))
                    ' viewlab off: the lab can be loaded but not viewed.
                    Assert.Equal({True, False}, ViewAndLoad(labs, Cards))
-                   Ui.CloseAll()
                End Sub)
     End Sub
 
@@ -74,13 +73,10 @@ Public Class ProfileTests
                    CType(Field(conf, "chkviewlab"), CheckBox).Checked = False
                    Click(conf, "butsave")
                    conf.Close()
-                   Ui.Pump(100)
-                   labs.Activate()
-                   Ui.Pump(100)
+                   Activated(labs)
                    Assert.Equal(Color.Black, Node(labs, Memory).ForeColor)
                    Assert.Equal(Color.DarkGray, Node(labs, Cards).ForeColor)
                    Assert.Equal({True, False}, ViewAndLoad(labs, Memory))
-                   Ui.CloseAll()
                End Sub)
     End Sub
 
@@ -95,9 +91,7 @@ Public Class ProfileTests
                    Ui.Answers.Enqueue("Yes")
                    Click(conf, "butdelete")
                    conf.Close()
-                   Ui.Pump(100)
-                   labs.Activate()
-                   Ui.Pump(100)
+                   Activated(labs)
                    Assert.Equal(0L, Scalar("select count(*) from lab_profconfig where profname='Weekend'"))
                    Assert.Equal(0L, Scalar("select count(*) from lab_conf"))
                    Assert.Equal(Color.Black, Node(labs, Memory).ForeColor)
@@ -108,7 +102,22 @@ Public Class ProfileTests
                                                    End Sub)
                    ClickMenu(labs, "mnuselectprofiles")
                    Assert.Equal({"DefaultProfile"}, names)
-                   Ui.CloseAll()
+               End Sub)
+    End Sub
+
+    ''' <summary>
+    ''' Closes what a test left open. frmlabsimmain is disposed, not closed: its FormClosing ends
+    ''' the application.
+    ''' </summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Ui.Run(Sub()
+                   For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
+                       If TypeOf f IsNot frmlabsimmain AndAlso f.Name <> "" Then f.Close()
+                   Next
+                   Ui.Pump(50)
+                   For Each f In Application.OpenForms.OfType(Of frmlabsimmain)().ToList()
+                       f.Dispose()
+                   Next
                End Sub)
     End Sub
 
@@ -117,6 +126,7 @@ Public Class ProfileTests
     Private Function OpenLabs() As frmlabs
         failure = Nothing
         TestDb.Fresh()
+        IO.Directory.CreateDirectory(IO.Path.Combine(App_path(), "lab_conf"))
         For Each f In IO.Directory.GetFiles(IO.Path.Combine(App_path(), "lab_conf"), "aplus_*")
             IO.File.Delete(f)
         Next
@@ -161,9 +171,16 @@ Public Class ProfileTests
                                             Click(f, "butok")
                                         End Sub)
         ClickMenu(labs, "mnuselectprofiles")
+        Activated(labs)
+    End Sub
+
+    ''' <summary>
+    ''' The labs window gets the focus back, as after a dialog closes (Xvfb has no window manager
+    ''' to raise Activated).
+    ''' </summary>
+    Private Sub Activated(ByVal labs As frmlabs)
         Ui.Pump(100)
-        labs.Activate()
-        Ui.Pump(100)
+        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(labs, {EventArgs.Empty})
     End Sub
 
     ''' <summary>Left-clicks the lab in the tree; gives Load Lab's and View Lab's Enabled.</summary>
@@ -237,6 +254,8 @@ Public Class ProfileTests
     End Function
 
     Private Function Scalar(ByVal sql As String) As Object
-        Return New Data.OleDb.OleDbCommand(sql, con).ExecuteScalar()
+        Dim cmd = con.CreateCommand()
+        cmd.CommandText = sql
+        Return cmd.ExecuteScalar()
     End Function
 End Class
