@@ -13,6 +13,7 @@ Public Class ProfileTests
     Private Const Memory As String = "Install memory modules"
     Private Const Cards As String = "Match the expansion cards"
     Private Const Printer As String = "Printer parts and their functions"
+    Private Const Remote As String = "Allow Remote Desktop connections"
     Private failure As Exception
 
     <Fact>
@@ -55,6 +56,27 @@ Public Class ProfileTests
                    Assert.Equal({False, False}, ViewAndLoad(labs, Memory))
                    ' viewlab off: the lab can be loaded but not viewed.
                    Assert.Equal({True, False}, ViewAndLoad(labs, Cards))
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ProfileKeepsItsStateAndFilesApartFromDefault()
+        Ui.Run(Sub()
+                   Dim labs = OpenLabs()
+                   AddProfile(labs, "Lab", True, {Memory})
+                   SelectProfile(labs, "Lab")
+                   WhenShown(Of frmviewandloadlab)(Sub(f) Click(f, "butloadlab"))
+                   ClickLab(labs, Remote)
+                   ' Leaving the profile saves the loaded lab under it.
+                   SelectProfile(labs, "DefaultProfile")
+                   Dim profind = Scalar("select profind from lab_profconfig where profname='Lab'")
+                   Assert.True(IO.File.Exists(IO.Path.Combine(App_path(), "lab_conf", "aplus_12-" & profind & ".con")))
+                   Assert.False(IO.File.Exists(IO.Path.Combine(App_path(), "lab_conf", "aplus_12-def.con")))
+                   Assert.True(CBool(Scalar("select last_attempted from lab_conf where labind=12 and profind=" & profind)))
+                   Assert.False(CBool(Scalar("select last_attempted from labex_expln where labind=12")))
+                   Assert.Equal(Color.Black, Node(labs, Remote).ForeColor)
+                   SelectProfile(labs, "Lab")
+                   Assert.NotEqual(Color.Black, Node(labs, Remote).ForeColor)
                End Sub)
     End Sub
 
@@ -190,10 +212,15 @@ Public Class ProfileTests
                                             result = {Field(f, "butloadlab").Enabled, Field(f, "butviewlab").Enabled}
                                             Click(f, "butcancel")
                                         End Sub)
-        Dim labnode As TreeNode = Node(labs, lab)
-        GetType(frmlabs).GetMethod("trlabexercise_NodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(labs, {labnode.TreeView, New TreeNodeMouseClickEventArgs(labnode, MouseButtons.Left, 1, 0, 0)})
+        ClickLab(labs, lab)
         Return result
     End Function
+
+    Private Sub ClickLab(ByVal labs As frmlabs, ByVal lab As String)
+        Dim labnode As TreeNode = Node(labs, lab)
+        GetType(frmlabs).GetMethod("trlabexercise_NodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(labs, {labnode.TreeView, New TreeNodeMouseClickEventArgs(labnode, MouseButtons.Left, 1, 0, 0)})
+        If failure IsNot Nothing Then Throw failure
+    End Sub
 
     ''' <summary>Runs act on the form of type T once it shows (inside its modal loop, if modal).</summary>
     Private Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
