@@ -56,6 +56,12 @@ Public Class ProfileTests
                    Assert.Equal({False, False}, ViewAndLoad(labs, Memory))
                    ' viewlab off: the lab can be loaded but not viewed.
                    Assert.Equal({True, False}, ViewAndLoad(labs, Cards))
+                   ' show answer and verify off: the lab window's buttons are off.
+                   WhenShown(Of frmviewandloadlab)(Sub(f) Click(f, "butloadlab"))
+                   ClickLab(labs, Cards)
+                   Dim labwindow = Ui.OpenForm(Of frmlabsimulator)()
+                   Assert.False(Field(labwindow, "butshowans").Enabled)
+                   Assert.False(Field(labwindow, "butverify").Enabled)
                End Sub)
     End Sub
 
