@@ -103,7 +103,7 @@ Public Class frmlabsimmain
 
         gstrlabprofile = ""
         btnForceGarbageCollection()
-        Application.Exit()
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
     Private Sub btnForceGarbageCollection()
 

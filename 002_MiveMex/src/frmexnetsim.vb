@@ -42,7 +42,7 @@ Public Class frmexnetsim
     End Sub
 
     Private Sub frmexnetsim_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Application.Exit()
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
 
     Private Sub mnuabout_Click(sender As Object, e As EventArgs) Handles mnuabout.Click

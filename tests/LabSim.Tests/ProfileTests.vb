@@ -47,7 +47,7 @@ Public Class ProfileTests
         Ui.Run(Sub()
                    Dim labs = OpenLabs()
                    AddProfile(labs, "Evening", False, {Memory, Printer})
-                   Assert.Equal(16L, Scalar("select count(*) from lab_conf c, lab_profconfig p where c.profind=p.profind and p.profname='Evening'"))
+                   Assert.Equal(CLng(Scalar("select count(*) from labex_expln")) - 2, Scalar("select count(*) from lab_conf c, lab_profconfig p where c.profind=p.profind and p.profname='Evening'"))
                    SelectProfile(labs, "Evening")
                    Assert.Equal(Color.DarkGray, Node(labs, Memory).ForeColor)
                    Assert.Equal(Color.Black, Node(labs, Cards).ForeColor)
