@@ -81,8 +81,3 @@ End Class
 Public Class frmselectprofiles
     Inherits Form
 End Class
-
-' --- issue 4 (help) ---
-Public Class frmhelpregister
-    Inherits Form
-End Class

@@ -57,7 +57,7 @@ Public Class frmlabs
     ''' </summary>
     Private Sub close_allopenedforms()
         Try
-            For Each OpenForm In Application.OpenForms
+            For Each OpenForm In New ArrayList(Application.OpenForms)
                 If OpenForm.name = "frmlabsimulator" Then
                     OpenForm.close()
                     OpenForm.dispose()
@@ -2027,7 +2027,7 @@ Public Class frmlabs
     ''' </summary>
     Private Sub procto_resetlabtodefvalues()
         Try
-            For Each openfrm In Application.OpenForms
+            For Each openfrm In New ArrayList(Application.OpenForms)
                 If openfrm.name = "frmlabsimulator" Then
                     openfrm.dispose()
                 End If
@@ -2127,8 +2127,8 @@ Public Class frmlabs
     End Sub
     ''' <summary>
     ''' Opens the right-clicked lab. If a lab is already loaded and was not reset since, its answers
-    ''' are saved and it becomes the previous lab to recolour. lab_reset is then cleared on every
-    ''' labex_expln row, whatever the profile. A reset lab is neither saved nor recoloured.
+    ''' are saved and it becomes the previous lab to recolour. A reset lab is neither saved nor
+    ''' recoloured; lab_reset is then cleared on every labex_expln row, as frmviewandloadlab does.
     ''' </summary>
     Private Sub mnuloadlab_Click(sender As Object, e As EventArgs) Handles mnuloadlab.Click
         Dim cmd As OleDbCommand
@@ -2140,16 +2140,16 @@ Public Class frmlabs
                 If blnisreset = False Then
                     save_labanswers()
                     gintprevlabind = lab_ind
-                    cmd = New OleDbCommand("update labex_expln set lab_reset=no", con)
-                    cmd.ExecuteNonQuery()
                 Else
                     gintprevlabind = 0
                     gstrprevlabname = ""
+                    cmd = New OleDbCommand("update labex_expln set lab_reset=no", con)
+                    cmd.ExecuteNonQuery()
                 End If
             End If
             ' The open lab windows named below are closed before the new one opens.
             Try
-                For Each opnfrm In Application.OpenForms
+                For Each opnfrm In New ArrayList(Application.OpenForms)
                     If opnfrm.name = "frmlabsimulator" Then
                         opnfrm.close()
                         opnfrm.dispose()

@@ -221,7 +221,7 @@ Public Class frmviewandloadlab
             Try
                 ' Every form that procto_loadform can open must be named here. Otherwise the
                 ' previous lab's screen stays open alongside the new one.
-                For Each frm In System.Windows.Forms.Application.OpenForms
+                For Each frm In New ArrayList(System.Windows.Forms.Application.OpenForms)
                     If frm.name = "frmlabsimulator" Then
                         frm.close()
                         frm.dispose()

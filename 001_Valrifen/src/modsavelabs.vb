@@ -2037,7 +2037,7 @@ Module Modsavelabs
     ''' </summary>
     Public Sub procto_closeforms()
         Try
-            For Each openform In Application.OpenForms
+            For Each openform In New ArrayList(Application.OpenForms)
                 If openform.name = "frmlabsimulator" Then
                     openform.close()
                     openform.dispose()
@@ -2154,7 +2154,8 @@ Module Modsavelabs
             Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.CommonApplicationData) & "\user_backup\se-valrifen")
         End If
         ' app_progdatapath is the folder created just above.
-        ds.WriteXml(app_progdatapath() & "\backup.xml")
+        ' With the schema, a table with no rows (e.g. lab_conf with no profiles) is kept, so restore finds it.
+        ds.WriteXml(app_progdatapath() & "\backup.xml", XmlWriteMode.WriteSchema)
 
         ' ds lives at module level. Clearing it means a second backup in the same session does not
         ' add tables whose names already exist, which DataSet rejects with an exception.
