@@ -121,6 +121,10 @@ Public Class frmlabs
                     OpenForm.close()
                     OpenForm.dispose()
                 End If
+                If OpenForm.name = "frmlabsimulator1" Or OpenForm.name = "Frmcmdprompt" Or OpenForm.name = "frmmobiledevicelab" Then
+                    OpenForm.close()
+                    OpenForm.dispose()
+                End If
             Next
             ' This is the VB default instance of frmlabsimulator, separate from the instances
             ' procto_loadform creates with New.
@@ -2066,6 +2070,9 @@ Public Class frmlabs
                 End If
                 If openfrm.name = "frmwindows10labs" Then
                     openfrm.close()
+                    openfrm.dispose()
+                End If
+                If openfrm.name = "frmlabsimulator1" Or openfrm.name = "frmconsole1" Or openfrm.name = "Frmcmdprompt" Or openfrm.name = "frmmobiledevicelab" Then
                     openfrm.dispose()
                 End If
             Next

@@ -303,10 +303,12 @@ Public Class frmviewandloadlab
             Me.Cursor = Cursors.WaitCursor
             procto_loadform()
             Me.Cursor = Cursors.Default
+            Me.Close()
             Me.Dispose()
         Else
             MsgBox("Please close Lab Configuration window")
             Me.Cursor = Cursors.Default
+            Me.Close()
             Me.Dispose()
 
         End If

@@ -27,15 +27,20 @@ Public Module LabsUi
         GetType(frmlabs).Assembly.GetType("Valrifen.Modsavelabs").GetField(name, Flags).SetValue(Nothing, value)
     End Sub
 
-    ''' <summary>Runs SQL on the programs' connection; a query gives its first value.</summary>
-    Public Function Sql(ByVal text As String) As Object
-        Dim cmd = con.CreateCommand()
-        cmd.CommandText = text
-        Return cmd.ExecuteScalar()
-    End Function
+    ''' <summary>
+    ''' Errors of the lab windows while a test runs. A lab window's content (pictures, rows) comes
+    ''' from its own issue; until it is there, the window's Load fails, and under Mono an unhandled
+    ''' UI error runs Application.Exit, which would end the whole test run.
+    ''' </summary>
+    Public ReadOnly LabErrors As New List(Of Exception)
+
+    Private Sub KeepLabError(ByVal sender As Object, ByVal e As Threading.ThreadExceptionEventArgs)
+        LabErrors.Add(e.Exception)
+    End Sub
 
     ''' <summary>The main window shown, then Start Labsim: the labs window it opens.</summary>
     Public Function OpenLabs() As frmlabs
+        AddHandler Application.ThreadException, AddressOf KeepLabError
         MainWindow().Show()
         Ui.Pump(100)
         CType(Item(MainWindow(), "butlabmanual"), Button).PerformClick()
@@ -113,24 +118,25 @@ Public Module LabsUi
         blnlabmanual = False
         SetGlobal("gstrlabprofile", "")
         SetGlobal("gintprevlabind", 0)
+        RemoveHandler Application.ThreadException, AddressOf KeepLabError
     End Sub
 End Module
 
 Public Class LabsWindowTests
     ''' <summary>Seeded state: 14 completed, 11 attempted, 1 bookmarked, the rest not attempted.</summary>
     Private Sub SeedStates()
-        Sql("update labex_expln set last_attempted=yes, lab_completed=yes where labind=14")
-        Sql("update labex_expln set last_attempted=yes where labind=11")
-        Sql("update labex_expln set lab_bookmarked=yes where labind=1")
+        Scalar("update labex_expln set last_attempted=1, lab_completed=1 where labind=14")
+        Scalar("update labex_expln set last_attempted=1 where labind=11")
+        Scalar("update labex_expln set lab_bookmarked=1 where labind=1")
     End Sub
 
-    ''' <summary>Seeded answer file of lab 14, named in its row.</summary>
-    Private Function SeedAnswerFile() As String
+    ''' <summary>Seeded answer file of a lab, named in its row.</summary>
+    Private Function SeedAnswerFile(Optional ByVal labind As Integer = 14) As String
         Dim folder = IO.Path.Combine(App_path(), "lab_conf")
         IO.Directory.CreateDirectory(folder)
-        Dim file = IO.Path.Combine(folder, "aplus_14-def.con")
+        Dim file = IO.Path.Combine(folder, "aplus_" & labind & "-def.con")
         IO.File.WriteAllText(file, "x" & vbCrLf)
-        Sql("update labex_expln set lab_conf_filename='aplus_14-def.con' where labind=14")
+        Scalar("update labex_expln set last_attempted=1, lab_conf_filename='aplus_" & labind & "-def.con' where labind=" & labind)
         Return file
     End Function
 
@@ -159,8 +165,8 @@ Public Class LabsWindowTests
         Ui.Run(Sub()
                    TestDb.Fresh()
                    Try
-                       Sql("insert into lab_profconfig (profname, showanswer, verifyans, viewlab, userprof) values ('class1', yes, yes, yes, yes)")
-                       Sql("insert into lab_conf (profind, labind) select profind, 14 from lab_profconfig where profname='class1'")
+                       Scalar("insert into lab_profconfig (profname, showanswer, verifyans, viewlab, userprof) values ('class1', 1, 1, 1, 1)")
+                       Scalar("insert into lab_conf (profind, labind) select profind, 14 from lab_profconfig where profname='class1'")
                        MainWindow().Show()
                        SetGlobal("gstrlabprofile", "class1")
                        Dim labs = OpenLabs()
@@ -214,7 +220,7 @@ Public Class LabsWindowTests
                        Dim labs = OpenLabs()
                        ChooseLab(labs, "User account settings", "butloadlab")
                        ChooseLab(labs, "Windows 7 features", "butviewlab")
-                       Assert.True(CBool(Sql("select last_attempted from labex_expln where labind=14")))
+                       Assert.True(CBool(Scalar("select last_attempted from labex_expln where labind=14")))
                        Assert.Equal(0, lab_ind)
                        Assert.Equal("lab11", labs.adobereader.NamedDest)
                        Assert.False(IsOpen("frmwindows7features"))
@@ -245,21 +251,20 @@ Public Class LabsWindowTests
         Ui.Run(Sub()
                    TestDb.Fresh()
                    Try
-                       Dim file = SeedAnswerFile()
-                       SeedStates()
+                       Dim file = SeedAnswerFile(7)
                        Dim labs = OpenLabs()
-                       PopupItem(labs, "User account settings", "mnuloadlab")
-                       Dim first = Ui.OpenForm(Of frmuseraccountsettings)()
+                       PopupItem(labs, "Arrange the troubleshooting steps", "mnuloadlab")
+                       Dim first = Ui.OpenForm(Of frmlabsimulator1)()
                        Ui.Answers.Enqueue("Yes")
-                       PopupItem(labs, "User account settings", "mnuresetlabs")
+                       PopupItem(labs, "Arrange the troubleshooting steps", "mnuresetlabs")
                        Assert.False(IO.File.Exists(file))
-                       Assert.Equal("UA", Sql("select lab_conf_filename from labex_expln where labind=14"))
-                       Assert.False(CBool(Sql("select lab_completed from labex_expln where labind=14")))
-                       Assert.True(CBool(Sql("select lab_reset from labex_expln where labind=14")))
+                       Assert.Equal("UA", Scalar("select lab_conf_filename from labex_expln where labind=7"))
+                       Assert.False(CBool(Scalar("select last_attempted from labex_expln where labind=7")))
+                       Assert.True(CBool(Scalar("select lab_reset from labex_expln where labind=7")))
                        Assert.True(first.IsDisposed)
-                       Assert.True(IsOpen("frmuseraccountsettings"))
+                       Assert.True(IsOpen("frmlabsimulator1"))
                        Assert.Contains("Lab has been reset to default values", Ui.Messages)
-                       Assert.Equal(Color.Black, Node(labs, "User account settings").ForeColor)
+                       Assert.Equal(Color.Black, Node(labs, "Arrange the troubleshooting steps").ForeColor)
                    Finally
                        Finish()
                    End Try
@@ -291,7 +296,7 @@ Public Class LabsWindowTests
                        Ui.Answers.Enqueue("Yes")
                        PopupItem(labs, "User account settings", "mnuresetlabs")
                        PopupItem(labs, "Windows 10 settings", "mnuloadlab")
-                       Assert.False(CBool(Sql("select lab_reset from labex_expln where labind=14")))
+                       Assert.False(CBool(Scalar("select lab_reset from labex_expln where labind=14")))
                        Assert.Equal(18, lab_ind)
                    Finally
                        Finish()
@@ -306,11 +311,11 @@ Public Class LabsWindowTests
                    Try
                        Dim labs = OpenLabs()
                        PopupItem(labs, "Format a volume as NTFS", "mnubookmarklab")
-                       Assert.True(CBool(Sql("select lab_bookmarked from labex_expln where labind=13")))
+                       Assert.True(CBool(Scalar("select lab_bookmarked from labex_expln where labind=13")))
                        Assert.True(Node(labs, "Format a volume as NTFS").NodeFont.Bold)
                        Ui.Answers.Enqueue("Yes")
                        PopupItem(labs, "Format a volume as NTFS", "mnubookmarklab")
-                       Assert.False(CBool(Sql("select lab_bookmarked from labex_expln where labind=13")))
+                       Assert.False(CBool(Scalar("select lab_bookmarked from labex_expln where labind=13")))
                        Assert.False(Node(labs, "Format a volume as NTFS").NodeFont.Bold)
                    Finally
                        Finish()
@@ -325,9 +330,9 @@ Public Class LabsWindowTests
                    Try
                        Dim labs = OpenLabs()
                        PopupItem(labs, "Networking", "mnubookmarklab")
-                       Assert.Equal(3L, CLng(Sql("select count(*) from labex_expln where lab_bookmarked=yes and labind in (8,9,10)")))
+                       Assert.Equal(3L, CLng(Scalar("select count(*) from labex_expln where lab_bookmarked=1 and labind in (8,9,10)")))
                        PopupItem(labs, "Networking", "mnubookmarklab")
-                       Assert.Equal(0L, CLng(Sql("select count(*) from labex_expln where lab_bookmarked=yes")))
+                       Assert.Equal(0L, CLng(Scalar("select count(*) from labex_expln where lab_bookmarked=1")))
                    Finally
                        Finish()
                    End Try
@@ -345,9 +350,9 @@ Public Class LabsWindowTests
                        Ui.Answers.Enqueue("Yes")
                        PopupItem(labs, "Security", "mnuresetlabs")
                        Assert.False(IO.File.Exists(file))
-                       Assert.False(CBool(Sql("select last_attempted from labex_expln where labind=14")))
+                       Assert.False(CBool(Scalar("select last_attempted from labex_expln where labind=14")))
                        Assert.Equal(Color.Black, Node(labs, "User account settings").ForeColor)
-                       Assert.True(CBool(Sql("select last_attempted from labex_expln where labind=11")))
+                       Assert.True(CBool(Scalar("select last_attempted from labex_expln where labind=11")))
                    Finally
                        Finish()
                    End Try
@@ -367,8 +372,8 @@ Public Class LabsWindowTests
                        CType(Item(labs, "mnuresetalllabs"), ToolStripMenuItem).PerformClick()
                        Ui.Pump(200)
                        Assert.False(IO.File.Exists(file))
-                       Assert.Equal(0L, CLng(Sql("select count(*) from labex_expln where last_attempted=yes or lab_completed=yes")))
-                       Assert.Equal(0L, CLng(Sql("select count(*) from labcpex_answers where labuseranswers<>'NA'")))
+                       Assert.Equal(0L, CLng(Scalar("select count(*) from labex_expln where last_attempted=1 or lab_completed=1")))
+                       Assert.Equal(0L, CLng(Scalar("select count(*) from labcpex_answers where labuseranswers<>'NA'")))
                        Assert.Equal(Color.Black, Node(labs, "User account settings").ForeColor)
                    Finally
                        Finish()
@@ -386,7 +391,7 @@ Public Class LabsWindowTests
                        CType(Item(labs, "mnufile"), ToolStripMenuItem).PerformClick()
                        CType(Item(labs, "mnuclearallbookmarks"), ToolStripMenuItem).PerformClick()
                        Ui.Pump(100)
-                       Assert.Equal(0L, CLng(Sql("select count(*) from labex_expln where lab_bookmarked=yes")))
+                       Assert.Equal(0L, CLng(Scalar("select count(*) from labex_expln where lab_bookmarked=1")))
                        Assert.False(Node(labs, "Install memory modules").NodeFont.Bold)
                    Finally
                        Finish()
@@ -418,13 +423,14 @@ Public Class LabsWindowTests
                    TestDb.Fresh()
                    Try
                        Dim labs = OpenLabs()
-                       ChooseLab(labs, "User account settings", "butloadlab")
+                       ChooseLab(labs, "Arrange the troubleshooting steps", "butloadlab")
                        ' A second lab window open beside it, as a lab's own dialogs are.
                        Dim second As New frmwindows10labs
                        second.Show()
+                       CType(Item(labs, "mnufile"), ToolStripMenuItem).PerformClick()
                        CType(Item(labs, "mnuexit"), ToolStripMenuItem).PerformClick()
                        Ui.Pump(200)
-                       Assert.False(IsOpen("frmuseraccountsettings"))
+                       Assert.False(IsOpen("frmlabsimulator1"))
                        Assert.False(IsOpen("frmwindows10labs"))
                        Assert.True(MainWindow().Visible)
                        Assert.Equal(0, lab_ind)

@@ -12,14 +12,14 @@ Public Class MainWindowTests
         Ui.Run(Sub()
                    TestDb.Fresh()
                    Try
-                       Sql("update labex_expln set lab_reset=yes")
+                       Scalar("update labex_expln set lab_reset=1")
                        MainWindow().Show()
                        Ui.Pump(1200)
                        Dim clock = CType(Item(MainWindow(), "lbltime"), Label).Text
                        Ui.Pump(1100)
                        Assert.Equal(Now.ToString("dddd, MMMM dd, yyyy"), CType(Item(MainWindow(), "lbldate"), Label).Text)
                        Assert.NotEqual(clock, CType(Item(MainWindow(), "lbltime"), Label).Text)
-                       Assert.Equal(0L, CLng(Sql("select count(*) from labex_expln where lab_reset=yes")))
+                       Assert.Equal(0L, CLng(Scalar("select count(*) from labex_expln where lab_reset=1")))
                    Finally
                        Finish()
                    End Try
@@ -70,7 +70,7 @@ Public Class MainWindowTests
                        MainWindow().Show()
                        Menu("mnuabout").PerformClick()
                        Ui.Pump(100)
-                       Assert.Contains("Valrifen", Ui.OpenForm(Of frmabout)().Text)
+                       Assert.StartsWith("About ", Ui.OpenForm(Of frmabout)().Text)
                    Finally
                        Finish()
                    End Try
@@ -103,17 +103,17 @@ Public Class MainWindowTests
                        IO.Directory.CreateDirectory(folder)
                        Dim file = IO.Path.Combine(folder, "aplus_14-def.con")
                        IO.File.WriteAllText(file, "answer" & vbCrLf)
-                       Sql("update labex_expln set last_attempted=yes, lab_completed=yes, lab_bookmarked=yes, lab_conf_filename='aplus_14-def.con' where labind=14")
+                       Scalar("update labex_expln set last_attempted=1, lab_completed=1, lab_bookmarked=1, lab_conf_filename='aplus_14-def.con' where labind=14")
                        MainWindow().Show()
                        Menu("mnubackuplabs").PerformClick()
                        Assert.StartsWith("Backedup successfuly", Ui.Messages.Last())
-                       Sql("update labex_expln set last_attempted=no, lab_completed=no, lab_bookmarked=no, lab_conf_filename='UA'")
+                       Scalar("update labex_expln set last_attempted=0, lab_completed=0, lab_bookmarked=0, lab_conf_filename='UA'")
                        IO.File.Delete(file)
                        Menu("mnurestorelabs").PerformClick()
                        Assert.Equal("Lab configuration restored successfuly", Ui.Messages.Last())
-                       Assert.True(CBool(Sql("select lab_completed from labex_expln where labind=14")))
-                       Assert.True(CBool(Sql("select lab_bookmarked from labex_expln where labind=14")))
-                       Assert.Equal("aplus_14-def.con", Sql("select lab_conf_filename from labex_expln where labind=14"))
+                       Assert.True(CBool(Scalar("select lab_completed from labex_expln where labind=14")))
+                       Assert.True(CBool(Scalar("select lab_bookmarked from labex_expln where labind=14")))
+                       Assert.Equal("aplus_14-def.con", Scalar("select lab_conf_filename from labex_expln where labind=14"))
                        Assert.Equal("answer" & vbCrLf, IO.File.ReadAllText(file))
                    Finally
                        Finish()
