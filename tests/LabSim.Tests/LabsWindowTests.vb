@@ -149,7 +149,7 @@ Public Class LabsWindowTests
                        Dim labs = OpenLabs()
                        Assert.False(MainWindow().Visible)
                        Assert.Equal(9, Tree(labs).Nodes.Count)
-                       Assert.Equal(18, Tree(labs).Nodes.Cast(Of TreeNode)().Sum(Function(s) s.Nodes.Count))
+                       Assert.Equal(IO.File.ReadAllLines(IO.Path.Combine(App_path(), "labs-sim.txt")).Count(Function(l) l.StartsWith("labname=")), Tree(labs).Nodes.Cast(Of TreeNode)().Sum(Function(s) s.Nodes.Count))
                        Assert.Equal(Color.LightGreen, Node(labs, "User account settings").ForeColor)
                        Assert.Equal(Color.Orange, Node(labs, "Windows 7 features").ForeColor)
                        Assert.Equal(Color.Black, Node(labs, "Format a volume as NTFS").ForeColor)
