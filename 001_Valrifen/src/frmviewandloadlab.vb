@@ -221,7 +221,7 @@ Public Class frmviewandloadlab
             Try
                 ' Every form that procto_loadform can open must be named here. Otherwise the
                 ' previous lab's screen stays open alongside the new one.
-                For Each frm In System.Windows.Forms.Application.OpenForms
+                For Each frm In New ArrayList(System.Windows.Forms.Application.OpenForms)
                     If frm.name = "frmlabsimulator" Then
                         frm.close()
                         frm.dispose()
@@ -303,10 +303,12 @@ Public Class frmviewandloadlab
             Me.Cursor = Cursors.WaitCursor
             procto_loadform()
             Me.Cursor = Cursors.Default
+            Me.Close()
             Me.Dispose()
         Else
             MsgBox("Please close Lab Configuration window")
             Me.Cursor = Cursors.Default
+            Me.Close()
             Me.Dispose()
 
         End If
