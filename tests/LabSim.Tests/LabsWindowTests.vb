@@ -28,9 +28,8 @@ Public Module LabsUi
     End Sub
 
     ''' <summary>
-    ''' Errors of the lab windows while a test runs. A lab window's content (pictures, rows) comes
-    ''' from its own issue; until it is there, the window's Load fails, and under Mono an unhandled
-    ''' UI error runs Application.Exit, which would end the whole test run.
+    ''' Errors of the lab windows while a test runs, kept (under Mono an unhandled UI error runs
+    ''' Application.Exit, which would end the whole test run) and failed at the test's end.
     ''' </summary>
     Public ReadOnly LabErrors As New List(Of Exception)
 
@@ -119,6 +118,9 @@ Public Module LabsUi
         SetGlobal("gstrlabprofile", "")
         SetGlobal("gintprevlabind", 0)
         RemoveHandler Application.ThreadException, AddressOf KeepLabError
+        Dim errors = LabErrors.ToList()
+        LabErrors.Clear()
+        Assert.Empty(errors)
     End Sub
 End Module
 
@@ -424,7 +426,8 @@ Public Class LabsWindowTests
                    Try
                        Dim labs = OpenLabs()
                        ChooseLab(labs, "Arrange the troubleshooting steps", "butloadlab")
-                       ' A second lab window open beside it, as a lab's own dialogs are.
+                       ' A second lab window open beside it, as a lab's own dialogs are (the w10 lab's sim form).
+                       gintqid = 18
                        Dim second As New frmwindows10labs
                        second.Show()
                        CType(Item(labs, "mnufile"), ToolStripMenuItem).PerformClick()
