@@ -130,7 +130,7 @@ Public Class frmaccountlockoutpolicy
             fname = dr1(7)
         End If
         dr1.Close()
-        picacclockpolicy.Load(strlocpath & "\" & fname)
+        picacclockpolicy.Load(IO.Path.Combine(strlocpath, fname))
 
     End Sub
 

@@ -44,7 +44,7 @@ Public Class frmlockoutthreshold
         If re.HasRows Then
             re.Read()
             ' Column 2 of the first matching row is read as the stored answer.
-            strans = re(2)
+            strans = re(4)
         End If
         re.Close()
         ' An answer of "NA" leaves the label at its designer default of 0.

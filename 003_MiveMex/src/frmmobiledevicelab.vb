@@ -117,7 +117,7 @@ Public Class frmmobiledevicelab
             strdevname = drfetchimage(7)
         End If
         drfetchimage.Close()
-        picmobdev.Load(strlocpath & "\" & strdevname)
+        picmobdev.Load(IO.Path.Combine(strlocpath, strdevname))
     End Sub
     ''' <summary>
     ''' Sets the outer size to 452 by 723, narrower than the designer's 874 client width. Controls

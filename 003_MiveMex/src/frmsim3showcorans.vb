@@ -35,7 +35,7 @@ Public Class frmsim3showcorans
 
             ' Stops at UBound - 1 to skip the spare empty slot left by fetch_coransimage.
             For i = 0 To UBound(strcoransimagesarr) - 1
-                images.Add(Image.FromFile(strpath & "\" & strcoransimagesarr(i)))
+                images.Add(Image.FromFile(IO.Path.Combine(strpath, strcoransimagesarr(i))))
             Next
             ' Timer1 starts only when every file has loaded, so one failure skips the whole
             ' slideshow. Each picture shows for 1.8 seconds.

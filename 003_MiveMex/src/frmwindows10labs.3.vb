@@ -23,10 +23,10 @@ Partial Public Class frmwindows10labs
             strimagename = rdrd(7)
         End If
         rdrd.Close()
-        picwupdate.Load(strlocapath & "\" & strimagename)
+        picwupdate.Load(IO.Path.Combine(strlocapath, strimagename))
         ' The Tag keeps the path of the image loaded into piclocserv.
         piclocserv.Tag = My.Application.Info.DirectoryPath & "\img2_locserv.jpg"
-        piclocserv.Load(My.Application.Info.DirectoryPath & "\img2_locserv.jpg")
+        piclocserv.Load(IO.Path.Combine(My.Application.Info.DirectoryPath, "img2_locserv.jpg"))
     End Sub
 
     Private Sub fetch_formsize()

@@ -350,16 +350,16 @@ Partial Public Class frmwindows10labs
             ' Steps 5 to 7 each place the slider button on their own coordinate row and swap in
             ' the matching uac7_n picture. The screenshot index is not changed, so the learner can
             ' move between positions freely.
-            picuac.Load(App_path() & "\uac7_1.jpg")
+            picuac.Load(IO.Path.Combine(App_path(), "uac7_1.jpg"))
 
         ElseIf clkeddevname = "useracccontrolset6" Then
             Thread.Sleep(1000)
             fetch_uac2butcoordinates()
-            picuac.Load(App_path() & "\uac7_2.jpg")
+            picuac.Load(IO.Path.Combine(App_path(), "uac7_2.jpg"))
         ElseIf clkeddevname = "useracccontrolset7" Then
             Thread.Sleep(1000)
             fetch_uac3butcoordinates()
-            picuac.Load(App_path() & "\uac7_3.jpg")
+            picuac.Load(IO.Path.Combine(App_path(), "uac7_3.jpg"))
         ElseIf clkeddevname = "useracccontrolset8" Then
             Thread.Sleep(1000)
             ' This step goes back one screenshot instead of forward before storing the answer and
@@ -475,7 +475,7 @@ Partial Public Class frmwindows10labs
         picuac.Top = toppos
         ' The slider picture always starts at the first position image. A saved answer restores
         ' only the button position.
-        picuac.Load(App_path() & "\uac7_1.jpg")
+        picuac.Load(IO.Path.Combine(App_path(), "uac7_1.jpg"))
         ' The picture is brought in front so it is drawn over the lab screenshot.
         picuac.BringToFront()
     End Sub

@@ -65,14 +65,14 @@ Partial Public Class frmwindows10labs
 
     Private Sub fetch_ans_selected_forpowerandsleep()
         Dim strans As String = ""
-        Dim objcmd As OleDbCommand = New OleDbCommand("select * from labcpex_answers where qid=" & gintqid & " and subqtype='w10'", con)
+        Dim objcmd As OleDbCommand = New OleDbCommand("select * from tbl_sim1quesans where qid=" & gintqid & " and subqtype='w10'", con)
         Dim objdr As OleDbDataReader = objcmd.ExecuteReader()
 
         If objdr.HasRows = True Then
             objdr.Read()
             ' Only the first matching row is read, and the answer is taken from the column at
             ' ordinal 2.
-            strans = objdr(2)
+            strans = objdr(4)
         End If
         objdr.Close()
 

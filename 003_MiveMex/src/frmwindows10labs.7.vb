@@ -67,7 +67,7 @@ Partial Public Class frmwindows10labs
         dreader = oledbcmd.ExecuteReader
         If dreader.HasRows Then
             dreader.Read()
-            strstatus = dreader.Item(2)
+            strstatus = dreader.Item(4)
         End If
         dreader.Close()
         If strstatus <> "NA" Then
@@ -283,7 +283,7 @@ Partial Public Class frmwindows10labs
         dreader = oledbcmd.ExecuteReader
         If dreader.HasRows Then
             dreader.Read()
-            strstatus = dreader.Item(2)
+            strstatus = dreader.Item(4)
         End If
         dreader.Close()
         If strstatus <> "NA" Then
@@ -304,7 +304,7 @@ Partial Public Class frmwindows10labs
         dreader = oledbcmd.ExecuteReader
         If dreader.HasRows Then
             dreader.Read()
-            strstatus = dreader.Item(2)
+            strstatus = dreader.Item(4)
         End If
         dreader.Close()
         If strstatus <> "NA" Then
@@ -349,7 +349,7 @@ Partial Public Class frmwindows10labs
         dreader = oledbcmd.ExecuteReader
         If dreader.HasRows Then
             dreader.Read()
-            strstatus = dreader.Item(2)
+            strstatus = dreader.Item(4)
         End If
         dreader.Close()
         ' Only "NA" falls back to "Local account". A missing row leaves strstatus as "", so the
@@ -584,7 +584,7 @@ Partial Public Class frmwindows10labs
         dreader = oledbcmd.ExecuteReader
         If dreader.HasRows Then
             dreader.Read()
-            strstatus = dreader.Item(2)
+            strstatus = dreader.Item(4)
         End If
         dreader.Close()
         If strstatus <> "NA" Then
@@ -610,7 +610,7 @@ Partial Public Class frmwindows10labs
         dreader = oledbcmd.ExecuteReader
         If dreader.HasRows Then
             dreader.Read()
-            strstatus = dreader.Item(2)
+            strstatus = dreader.Item(4)
         End If
         dreader.Close()
         If strstatus <> "NA" Then

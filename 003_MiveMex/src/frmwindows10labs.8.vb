@@ -267,7 +267,7 @@ Partial Public Class frmwindows10labs
 
         If dr.HasRows Then
             dr.Read()
-            labans = dr(2)
+            labans = dr(4)
         End If
 
         dr.Close()
@@ -298,13 +298,13 @@ Partial Public Class frmwindows10labs
         Dim labans As String = ""
         Dim str() As String
 
-        Dim cmd1 As OleDbCommand = New OleDbCommand("select * from labcpex_answers where qid=? and subqtype='w10'", con)
+        Dim cmd1 As OleDbCommand = New OleDbCommand("select * from tbl_sim1quesans where qid=? and subqtype='w10'", con)
         cmd1.Parameters.AddWithValue("@qid", CInt(gintqid))
         Dim dr As OleDbDataReader = cmd1.ExecuteReader
 
         If dr.HasRows Then
             dr.Read()
-            labans = dr(2)
+            labans = dr(4)
         End If
 
         dr.Close()
@@ -332,13 +332,13 @@ Partial Public Class frmwindows10labs
         Dim labans As String = ""
         Dim str() As String
 
-        Dim cmd1 As OleDbCommand = New OleDbCommand("select * from labcpex_answers where qid=? and subqtype='w10'", con)
+        Dim cmd1 As OleDbCommand = New OleDbCommand("select * from tbl_sim1quesans where qid=? and subqtype='w10'", con)
         cmd1.Parameters.AddWithValue("@qid", CInt(gintqid))
         Dim dr As OleDbDataReader = cmd1.ExecuteReader
 
         If dr.HasRows Then
             dr.Read()
-            labans = dr(2)
+            labans = dr(4)
         End If
 
         dr.Close()
@@ -612,7 +612,7 @@ Partial Public Class frmwindows10labs
                 ' Tag is set together with the image so that piclocserv_Click can tell the current
                 ' state.
                 piclocserv.Tag = My.Application.Info.DirectoryPath & "\img1_locserv.jpg"
-                piclocserv.Load(My.Application.Info.DirectoryPath & "\img1_locserv.jpg")
+                piclocserv.Load(IO.Path.Combine(My.Application.Info.DirectoryPath, "img1_locserv.jpg"))
                 lbllocserv2.Text = "ON"
             ElseIf labans = "OFF" Then
                 If locexsubtype = "locservice" Then
@@ -623,7 +623,7 @@ Partial Public Class frmwindows10labs
                     lbllocserv1.Text = "Camera access for this device"
                 End If
                 piclocserv.Tag = My.Application.Info.DirectoryPath & "\img2_locserv.jpg"
-                piclocserv.Load(My.Application.Info.DirectoryPath & "\img2_locserv.jpg")
+                piclocserv.Load(IO.Path.Combine(My.Application.Info.DirectoryPath, "img2_locserv.jpg"))
                 lbllocserv2.Text = "OFF"
             End If
         Else
@@ -644,7 +644,7 @@ Partial Public Class frmwindows10labs
             ' that includes while the placeholder is showing.
             If txtusername.Text <> "" Then
                 butok.Enabled = True
-            ElseIf txtsearch.Text <> "Sign-in address" Then
+            ElseIf txtusername.Text <> "Sign-in address" Then
                 butok.Enabled = True
             Else
                 butok.Enabled = False
@@ -660,7 +660,7 @@ Partial Public Class frmwindows10labs
         ' runs and the click does nothing.
         If piclocserv.Tag = (My.Application.Info.DirectoryPath & "\img1_locserv.jpg") Then
             piclocserv.Tag = My.Application.Info.DirectoryPath & "\img2_locserv.jpg"
-            piclocserv.Load(My.Application.Info.DirectoryPath & "\img2_locserv.jpg")
+            piclocserv.Load(IO.Path.Combine(My.Application.Info.DirectoryPath, "img2_locserv.jpg"))
             lbllocserv2.Text = "OFF"
             ' The answer is written only while both flags are False. Otherwise the switch changes
             ' on screen but nothing is stored.
@@ -682,7 +682,7 @@ Partial Public Class frmwindows10labs
             panellocationservice.Visible = False
         ElseIf piclocserv.Tag = (My.Application.Info.DirectoryPath & "\img2_locserv.jpg") Then
             piclocserv.Tag = My.Application.Info.DirectoryPath & "\img1_locserv.jpg"
-            piclocserv.Load(My.Application.Info.DirectoryPath & "\img1_locserv.jpg")
+            piclocserv.Load(IO.Path.Combine(My.Application.Info.DirectoryPath, "img1_locserv.jpg"))
             lbllocserv2.Text = "ON"
             If gblnrevbutclk = False And gblnResOpen = False Then
                 update_anstable("ON")
