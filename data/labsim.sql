@@ -603,7 +603,7 @@ INSERT INTO tbl_sim1quesans (qid, subqid, subqtype, corans, userans, subqtype1) 
     (113, 1, 'w10', '4#5#2#3', 'NA', 'powersleep'),
     (114, 1, 'w10', 'LABPC01', 'NA', 'remotedesktop'),
     (115, 1, 'w10', 'Test#pass#pass', 'NA', 'createuser'),
-    (116, 1, 'w10', '21#81', 'NA', 'uac'),
+    (116, 1, 'w10', '41#81', 'NA', 'uac'),
     (117, 1, 'w10', 'aplus@123#aplus@123#', 'NA', 'changepassword'),
     (118, 1, 'w10', 'removed', 'NA', 'removeuser'),
     (119, 1, 'w10', 'Administrator', 'NA', 'accounttype'),

@@ -7,7 +7,7 @@ Public Class frmexnetsim
     Private Sub butback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butback.Click
         Dim frm = New frmsingleuser
         frm.Show()
-        Dispose(False)
+        Hide()
     End Sub
 
     Private Sub butexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butexit.Click
@@ -37,12 +37,12 @@ Public Class frmexnetsim
             Dim frm = New frmmode
             frm.rdoprevreport.Visible = True
             frm.Show()
-            Dispose(False)
+            Hide()
         End If
     End Sub
 
     Private Sub frmexnetsim_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Application.Exit()
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
 
     Private Sub mnuabout_Click(sender As Object, e As EventArgs) Handles mnuabout.Click

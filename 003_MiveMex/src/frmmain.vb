@@ -12,7 +12,7 @@ Public Class frmmain
 
         Dim obj As New frmmode
         obj.Show()
-        Me.Hide()
+        Me.BeginInvoke(New MethodInvoker(AddressOf Me.Hide))
     End Sub
     Private Sub procto_calldll()
 
