@@ -18,7 +18,7 @@ Public Class frmexnetsim
         If rdonetsim.Checked = True Then
 
             Dim p1 = New Process
-            Dim psi1 = New ProcessStartInfo(My.Application.Info.DirectoryPath & "\Valrifen-demo.exe", "labsim")
+            Dim psi1 = New ProcessStartInfo(IO.Path.Combine(My.Application.Info.DirectoryPath, "Valrifen-demo.exe"), "labsim")
             Me.Hide()
             p1.StartInfo = psi1
             p1.Start()
@@ -27,7 +27,7 @@ Public Class frmexnetsim
         ElseIf rdoexsim1.Checked = True Then
 
             Dim p = New Process
-            Dim psi = New ProcessStartInfo(My.Application.Info.DirectoryPath & "\apluspractapp-Examsim-Demo.exe", gstrsuser)
+            Dim psi = New ProcessStartInfo(IO.Path.Combine(My.Application.Info.DirectoryPath, "apluspractapp-Examsim-Demo.exe"), gstrsuser)
             Me.Hide()
             p.StartInfo = psi
             p.Start()

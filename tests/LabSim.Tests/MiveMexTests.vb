@@ -527,6 +527,8 @@ Public Class MiveMexTests
                    TestDb.Fresh()
                    Dim mode As New frmmode
                    mode.Show()
+                   Dim lst = CType(Ctl(mode, "lstques"), ListBox)
+                   lst.SelectedIndex = lst.Items.IndexOf("Question 101 (alc)")
                    CType(Ctl(mode, "butshowans"), Button).PerformClick()
                    Dim f = Ui.OpenForm(Of frmsim3showcorans)()
                    Dim pic = CType(Ctl(f, "piccorans"), PictureBox)
@@ -664,7 +666,7 @@ Public Class MiveMexTests
     <Fact>
     Public Sub LauncherLabSimStartsValrifenAndShowsAgain()
         Ui.Run(Sub()
-                   RunFromLauncher("rdonetsim", "Valrifen-demo.exe", Sub(c) Assert.Matches("Valrifen-demo\.exe labsim", c))
+                   RunFromLauncher("rdonetsim", "Valrifen-demo.exe", Sub(c) Assert.True(WindowShown("Lab Simulator"), c))
                End Sub)
     End Sub
 
