@@ -7,7 +7,7 @@ Public Class frmexnetsim
     Private Sub butback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butback.Click
         Dim frm = New frmsingleuser
         frm.Show()
-        Dispose(False)
+        Hide()
     End Sub
 
     Private Sub butexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butexit.Click
@@ -18,7 +18,7 @@ Public Class frmexnetsim
         If rdonetsim.Checked = True Then
 
             Dim p1 = New Process
-            Dim psi1 = New ProcessStartInfo(My.Application.Info.DirectoryPath & "\Valrifen-demo.exe", "labsim")
+            Dim psi1 = New ProcessStartInfo(IO.Path.Combine(My.Application.Info.DirectoryPath, "Valrifen-demo.exe"), "labsim")
             Me.Hide()
             p1.StartInfo = psi1
             p1.Start()
@@ -27,7 +27,7 @@ Public Class frmexnetsim
         ElseIf rdoexsim1.Checked = True Then
 
             Dim p = New Process
-            Dim psi = New ProcessStartInfo(My.Application.Info.DirectoryPath & "\apluspractapp-Examsim-Demo.exe", gstrsuser)
+            Dim psi = New ProcessStartInfo(IO.Path.Combine(My.Application.Info.DirectoryPath, "apluspractapp-Examsim-Demo.exe"), gstrsuser)
             Me.Hide()
             p.StartInfo = psi
             p.Start()
@@ -37,7 +37,7 @@ Public Class frmexnetsim
             Dim frm = New frmmode
             frm.rdoprevreport.Visible = True
             frm.Show()
-            Dispose(False)
+            Hide()
         End If
     End Sub
 
