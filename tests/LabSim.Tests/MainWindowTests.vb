@@ -144,4 +144,14 @@ Public Class MainWindowTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ExitEndsTheProgram()
+        Using program As New ProgramOnDisplay("Valrifen-demo.exe", "labsim")
+            Dim w = program.WindowAt("Exit")
+            program.Click(w.X + 20, w.Y + 10)
+            Assert.True(program.Program.WaitForExit(15000))
+            Assert.Equal(0, program.Program.ExitCode)
+        End Using
+    End Sub
 End Class

@@ -42,7 +42,7 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub MiveMexUpdateRunsInstallerAndEnds()
-        Using server As New StandInServer(Newer), program As New ProgramOnDisplay(server, "MiveMex.exe", "student1")
+        Using server As New StandInServer(Newer), program As New ProgramOnDisplay("MiveMex.exe", "student1", server)
             ' frmmain opens the exam mode window; its Back leads to the launcher.
             Dim back = program.WindowAt("&Back")
             program.Click(back.X + 20, back.Y + 10)
@@ -89,7 +89,7 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub ValrifenUpdateRunsInstallerAndEnds()
-        Using server As New StandInServer(Newer), program As New ProgramOnDisplay(server, "Valrifen-demo.exe", "labsim")
+        Using server As New StandInServer(Newer), program As New ProgramOnDisplay("Valrifen-demo.exe", "labsim", server)
             ' Simulator, then Help (its first item is Contents) down to Check for Updates.
             Dim w = program.WindowAt("Lab Simulator")
             program.Click(w.X + 20, w.Y + 12)
@@ -219,22 +219,25 @@ Friend Class ProgramOnDisplay
     <DllImport("libXtst.so.6")> Private Shared Function XTestFakeButtonEvent(ByVal d As IntPtr, ByVal button As Integer, ByVal down As Boolean, ByVal delay As IntPtr) As Integer
     End Function
 
-    Public Sub New(ByVal server As StandInServer, ByVal exe As String, ByVal args As String)
+    ''' <summary>Without a server the program runs in bin/ with its settings as they are.</summary>
+    Public Sub New(ByVal exe As String, ByVal args As String, Optional ByVal server As StandInServer = Nothing)
         ' Xvfb picks a free display itself and names it on its output once it is ready.
         xvfb = Process.Start(New ProcessStartInfo("Xvfb", "-displayfd 1 -screen 0 1024x768x24 -nolisten tcp") With {
                              .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         display = ":" & xvfb.StandardOutput.ReadLine()
         xdisplay = XOpenDisplay(display)
         Dim psi As New ProcessStartInfo("mono", """" & IO.Path.Combine(StandInServer.Bin, exe) & """ " & args) With {
-            .WorkingDirectory = server.Folder, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+            .WorkingDirectory = If(server Is Nothing, StandInServer.Bin, server.Folder), .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         psi.EnvironmentVariables("DISPLAY") = display
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        config = IO.Path.Combine(StandInServer.Bin, exe & ".config")
-        configtext = IO.File.ReadAllText(config)
-        Dim doc As New Xml.XmlDocument
-        doc.Load(config)
-        doc.SelectSingleNode("//appSettings/add[@key='UpdatesUrl']/@value").Value = server.Url & "netsims.xml"
-        doc.Save(config)
+        If server IsNot Nothing Then
+            config = IO.Path.Combine(StandInServer.Bin, exe & ".config")
+            configtext = IO.File.ReadAllText(config)
+            Dim doc As New Xml.XmlDocument
+            doc.Load(config)
+            doc.SelectSingleNode("//appSettings/add[@key='UpdatesUrl']/@value").Value = server.Url & "netsims.xml"
+            doc.Save(config)
+        End If
         Program = Process.Start(psi)
     End Sub
 
@@ -296,6 +299,6 @@ Friend Class ProgramOnDisplay
         ' Ended as Xvfb expects (TERM), so that it takes its lock file and socket away.
         Process.Start("kill", xvfb.Id.ToString()).WaitForExit()
         xvfb.WaitForExit(5000)
-        IO.File.WriteAllText(config, configtext)
+        If config IsNot Nothing Then IO.File.WriteAllText(config, configtext)
     End Sub
 End Class
