@@ -75,21 +75,30 @@ Public Class DragDropLabTests
     Public Sub DtmRightMatchesVerifyGradeAndComeBack()
         Ui.Run(Sub()
                    TestDb.Fresh()
-                   Dim f = OpenLab(1, "DTM")
-                   Assert.Equal("Install memory modules", Field(Of Label)(f, "lblques").Text)
-                   Dim qus = Field(Of Label())(f, "lbldragtype2qus").Where(Function(l) l IsNot Nothing AndAlso l.Visible).ToList()
-                   Assert.Equal(3, qus.Count)
-                   For Each q In qus
-                       Drop(lbldragtype2ans(CInt(q.Tag) - 1), q)
-                   Next
-                   Ctl(Of Button)(f, "butverify").PerformClick()
-                   Assert.Equal("Answers are correct", Ui.Messages.Last())
-                   f.Close()
-                   Assert.True(CBool(TestDb.Scalar("select lab_completed from labex_expln where labind=1")))
-                   Assert.Contains("dtm: 2:2:", AnswerFile(1))
-                   f = OpenLab(1, "DTM")
-                   Assert.Equal("SO-DIMM", lbldragtype2ans(1).Text)
-                   f.Close()
+                   Try
+                       Dim labs = OpenLabs()
+                       ChooseLab(labs, "Install memory modules", "butloadlab")
+                       Dim f As Form = Ui.OpenForm(Of frmlabsimulator)()
+                       Assert.Equal("Install memory modules", Field(Of Label)(f, "lblques").Text)
+                       Dim qus = Field(Of Label())(f, "lbldragtype2qus").Where(Function(l) l IsNot Nothing AndAlso l.Visible).ToList()
+                       Assert.Equal(3, qus.Count)
+                       For Each q In qus
+                           Drop(lbldragtype2ans(CInt(q.Tag) - 1), q)
+                       Next
+                       Ctl(Of Button)(f, "butverify").PerformClick()
+                       Assert.Equal("Answers are correct", Ui.Messages.Last())
+                       Assert.Equal(Color.Black, Node(labs, "Install memory modules").ForeColor)
+                       f.Close()
+                       Activated(labs)
+                       Assert.Equal(Color.LightGreen, Node(labs, "Install memory modules").ForeColor)
+                       Assert.True(CBool(TestDb.Scalar("select lab_completed from labex_expln where labind=1")))
+                       Assert.Contains("dtm: 2:2:", AnswerFile(1))
+                       f = OpenLab(1, "DTM")
+                       Assert.Equal("SO-DIMM", lbldragtype2ans(1).Text)
+                       f.Close()
+                   Finally
+                       Finish()
+                   End Try
                End Sub)
     End Sub
 
@@ -117,6 +126,31 @@ Public Class DragDropLabTests
                                                      Sub(c) Assert.StartsWith("A DIMM", Ctl(Of TextBox)(c, "txtFlash").Text))
                    Assert.NotNull(card)
                    f.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub LabManualKeepsTheOpenManualAndOpensOneWhenNoneIs()
+        Ui.Run(Sub()
+                   TestDb.Fresh()
+                   Try
+                       Dim labs = OpenLabs()
+                       ChooseLab(labs, "Install memory modules", "butloadlab")
+                       Dim f = Ui.OpenForm(Of frmlabsimulator)()
+                       Ctl(Of Button)(f, "butlabmanual").PerformClick()
+                       Assert.Same(labs, Ui.OpenForm(Of frmlabs)())
+                       Assert.Equal("lab1", labs.adobereader.NamedDest)
+                       ' Closing a lab window clears blnlabmanual: the next lab's button opens the manual in a labs window of its own.
+                       f.Close()
+                       ChooseLab(labs, "Match the expansion cards", "butloadlab")
+                       Ctl(Of Button)(Ui.OpenForm(Of frmlabsimulator)(), "butlabmanual").PerformClick()
+                       Ui.Pump(200)
+                       Dim manual = Ui.OpenForm(Of frmlabs)()
+                       Assert.NotSame(labs, manual)
+                       Assert.EndsWith("A+ Manual.pdf", manual.adobereader.src)
+                   Finally
+                       Finish()
+                   End Try
                End Sub)
     End Sub
 

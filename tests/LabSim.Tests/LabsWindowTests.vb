@@ -76,7 +76,10 @@ Public Module LabsUi
         Ui.Pump(200)
     End Sub
 
-    ''' <summary>Once a (modal) form of type T shows, runs the action on it.</summary>
+    ''' <summary>
+    ''' Once a (modal) form of type T shows, runs the action on it; if the action fails, the error
+    ''' is kept with the lab errors and the form closed, so that its modal loop ends.
+    ''' </summary>
     Public Sub WhenShown(Of T As Form)(ByVal action As Action(Of T))
         Dim tm As New Windows.Forms.Timer With {.Interval = 50}
         AddHandler tm.Tick, Sub()
@@ -84,9 +87,23 @@ Public Module LabsUi
                                 If f Is Nothing OrElse Not f.Visible Then Return
                                 tm.Stop()
                                 tm.Dispose()
-                                action(f)
+                                Try
+                                    action(f)
+                                Catch ex As Exception
+                                    LabErrors.Add(ex)
+                                    f.Close()
+                                End Try
                             End Sub
         tm.Start()
+    End Sub
+
+    ''' <summary>
+    ''' The labs window gets the focus back, as after a dialog or a lab window closes (Xvfb has no
+    ''' window manager to raise Activated).
+    ''' </summary>
+    Public Sub Activated(ByVal labs As frmlabs)
+        Ui.Pump(100)
+        GetType(Form).GetMethod("OnActivated", Flags).Invoke(labs, {EventArgs.Empty})
     End Sub
 
     ''' <summary>Clicks a lab, then the given button of the View / Load dialog it opens.</summary>
