@@ -148,10 +148,8 @@ Public Class MainWindowTests
     <Fact>
     Public Sub ExitEndsTheProgram()
         Using program As New ProgramOnDisplay("Valrifen-demo.exe", "labsim")
-            Dim w = program.WindowAt("Exit")
-            program.Click(w.X + 20, w.Y + 10)
-            Assert.True(program.Program.WaitForExit(15000))
-            Assert.Equal(0, program.Program.ExitCode)
+            program.ClickOn("Exit")
+            Assert.Equal(0, program.ExitCode())
         End Using
     End Sub
 End Class

@@ -719,23 +719,19 @@ Public Class MiveMexTests
     <Fact>
     Public Sub ExamModeExitEndsTheProgram()
         Using program As New ProgramOnDisplay("MiveMex.exe", "student1")
-            Dim w = program.WindowAt("E&xit")
-            program.Click(w.X + 20, w.Y + 10)
-            Assert.True(program.Program.WaitForExit(15000))
-            Assert.Equal(0, program.Program.ExitCode)
+            program.ClickOn("E&xit")
+            Assert.Equal(0, program.ExitCode())
         End Using
     End Sub
 
     <Fact>
     Public Sub LauncherExitEndsTheProgram()
         Using program As New ProgramOnDisplay("MiveMex.exe", "student1")
-            Dim back = program.WindowAt("&Back")
-            program.Click(back.X + 20, back.Y + 10)
+            program.ClickOn("&Back")
             ' The hidden exam mode window keeps its own E&xit: the launcher's stands left of its Next.
             Dim nextbutton = program.WindowAt("&Next")
             program.Click(nextbutton.X - 60, nextbutton.Y + 10)
-            Assert.True(program.Program.WaitForExit(15000))
-            Assert.Equal(0, program.Program.ExitCode)
+            Assert.Equal(0, program.ExitCode())
         End Using
     End Sub
 End Class

@@ -1,5 +1,4 @@
 Imports System.Drawing
-Imports System.Reflection
 Imports MiveMex
 Imports Valrifen
 
@@ -14,7 +13,6 @@ Public Class ProfileTests
     Private Const Cards As String = "Match the expansion cards"
     Private Const Printer As String = "Printer parts and their functions"
     Private Const Remote As String = "Allow Remote Desktop connections"
-    Private failure As Exception
 
     <Fact>
     Public Sub SignInRefusesEmptyNameAndOpensConfigurationInItsMode()
@@ -35,7 +33,7 @@ Public Class ProfileTests
                    Assert.True(Field(conf, "butdelete").Visible)
                    Assert.False(Field(conf, "butadd").Visible)
                    Assert.True(Modsavelabs("blnconfiglabopen"))
-                   ClickMenu(labs, "mnuloadlab")
+                   PopupItem(labs, Memory, "mnuloadlab")
                    Assert.Equal("Please close the Lab Configuration window", Ui.Messages.Last())
                    conf.Close()
                    Assert.False(Modsavelabs("blnconfiglabopen"))
@@ -57,8 +55,7 @@ Public Class ProfileTests
                    ' viewlab off: the lab can be loaded but not viewed.
                    Assert.Equal({True, False}, ViewAndLoad(labs, Cards))
                    ' show answer and verify off: the lab window's buttons are off.
-                   WhenShown(Of frmviewandloadlab)(Sub(f) Click(f, "butloadlab"))
-                   ClickLab(labs, Cards)
+                   ChooseLab(labs, Cards, "butloadlab")
                    Dim labwindow = Ui.OpenForm(Of frmlabsimulator)()
                    Assert.False(Field(labwindow, "butshowans").Enabled)
                    Assert.False(Field(labwindow, "butverify").Enabled)
@@ -71,8 +68,7 @@ Public Class ProfileTests
                    Dim labs = OpenLabs()
                    AddProfile(labs, "Lab", True, {Memory})
                    SelectProfile(labs, "Lab")
-                   WhenShown(Of frmviewandloadlab)(Sub(f) Click(f, "butloadlab"))
-                   ClickLab(labs, Remote)
+                   ChooseLab(labs, Remote, "butloadlab")
                    ' Leaving the profile saves the loaded lab under it.
                    SelectProfile(labs, "DefaultProfile")
                    Dim profind = Scalar("select profind from lab_profconfig where profname='Lab'")
@@ -133,39 +129,21 @@ Public Class ProfileTests
                End Sub)
     End Sub
 
-    ''' <summary>
-    ''' Closes what a test left open. frmlabsimmain is disposed, not closed: its FormClosing ends
-    ''' the application.
-    ''' </summary>
+    ''' <summary>Closes what a test left open (LabsUi.Finish).</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
-        Ui.Run(Sub()
-                   For Each f As Form In Application.OpenForms.Cast(Of Form)().Reverse().ToList()
-                       If TypeOf f IsNot frmlabsimmain AndAlso f.Name <> "" Then f.Close()
-                   Next
-                   Ui.Pump(50)
-                   For Each f In Application.OpenForms.OfType(Of frmlabsimmain)().ToList()
-                       f.Dispose()
-                   Next
-               End Sub)
+        Ui.Run(AddressOf Finish)
     End Sub
 
     ' ---- helpers: the labs window as the program opens it, and its menus ----
 
+    ''' <summary>A fresh database and no answer files, then the labs window (LabsUi.OpenLabs).</summary>
     Private Function OpenLabs() As frmlabs
-        failure = Nothing
         TestDb.Fresh()
         IO.Directory.CreateDirectory(IO.Path.Combine(App_path(), "lab_conf"))
         For Each f In IO.Directory.GetFiles(IO.Path.Combine(App_path(), "lab_conf"), "aplus_*")
             IO.File.Delete(f)
         Next
-        Dim t = GetType(frmlabsimmain).Assembly.GetType("Valrifen.My.MyProject")
-        Dim forms = t.GetProperty("Forms", BindingFlags.NonPublic Or BindingFlags.Static).GetValue(Nothing)
-        Dim main As Form = forms.GetType().GetProperty("frmlabsimmain").GetValue(forms)
-        main.Show()
-        Ui.Pump(100)
-        Click(main, "butlabmanual")
-        Ui.Pump(200)
-        Return Ui.OpenForm(Of frmlabs)()
+        Return LabsUi.OpenLabs()
     End Function
 
     Private Function SignIn(ByVal labs As frmlabs, ByVal menu As String) As frmlabconfiguration
@@ -202,15 +180,6 @@ Public Class ProfileTests
         Activated(labs)
     End Sub
 
-    ''' <summary>
-    ''' The labs window gets the focus back, as after a dialog closes (Xvfb has no window manager
-    ''' to raise Activated).
-    ''' </summary>
-    Private Sub Activated(ByVal labs As frmlabs)
-        Ui.Pump(100)
-        GetType(Form).GetMethod("OnActivated", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(labs, {EventArgs.Empty})
-    End Sub
-
     ''' <summary>Left-clicks the lab in the tree; gives Load Lab's and View Lab's Enabled.</summary>
     Private Function ViewAndLoad(ByVal labs As frmlabs, ByVal lab As String) As Boolean()
         Dim result As Boolean() = Nothing
@@ -218,47 +187,12 @@ Public Class ProfileTests
                                             result = {Field(f, "butloadlab").Enabled, Field(f, "butviewlab").Enabled}
                                             Click(f, "butcancel")
                                         End Sub)
-        ClickLab(labs, lab)
+        ClickNode(labs, lab, MouseButtons.Left)
         Return result
     End Function
 
-    Private Sub ClickLab(ByVal labs As frmlabs, ByVal lab As String)
-        Dim labnode As TreeNode = Node(labs, lab)
-        GetType(frmlabs).GetMethod("trlabexercise_NodeMouseClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(labs, {labnode.TreeView, New TreeNodeMouseClickEventArgs(labnode, MouseButtons.Left, 1, 0, 0)})
-        If failure IsNot Nothing Then Throw failure
-    End Sub
-
-    ''' <summary>Runs act on the form of type T once it shows (inside its modal loop, if modal).</summary>
-    Private Sub WhenShown(Of T As Form)(ByVal act As Action(Of T))
-        Dim timer As New Timer With {.Interval = 50}
-        AddHandler timer.Tick, Sub()
-                                   Dim f = Ui.OpenForm(Of T)()
-                                   If f Is Nothing OrElse Not f.Visible Then Return
-                                   timer.Dispose()
-                                   Try
-                                       act(f)
-                                   Catch ex As Exception
-                                       failure = ex
-                                       f.Close()
-                                   End Try
-                               End Sub
-        timer.Start()
-    End Sub
-
-    Private Sub ClickMenu(ByVal f As Form, ByVal name As String)
-        Dim items = f.Controls.OfType(Of MenuStrip)().SelectMany(Function(m) m.Items.Cast(Of ToolStripItem)()).ToList()
-        Dim i = 0
-        While i < items.Count
-            If TypeOf items(i) Is ToolStripMenuItem Then items.AddRange(CType(items(i), ToolStripMenuItem).DropDownItems.Cast(Of ToolStripItem)())
-            i += 1
-        End While
-        Dim item = items.FirstOrDefault(Function(m) m.Name = name)
-        If item IsNot Nothing Then
-            item.PerformClick()
-        Else
-            GetType(frmlabs).GetMethod(name & "_Click", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(f, {f, EventArgs.Empty})
-        End If
-        If failure IsNot Nothing Then Throw failure
+    Private Sub ClickMenu(ByVal labs As frmlabs, ByVal name As String)
+        CType(Item(labs, name), ToolStripMenuItem).PerformClick()
     End Sub
 
     Private Function Field(ByVal f As Form, ByVal name As String) As Control
@@ -268,10 +202,6 @@ Public Class ProfileTests
     Private Sub Click(ByVal f As Form, ByVal name As String)
         CType(Field(f, name), Button).PerformClick()
     End Sub
-
-    Private Function Node(ByVal labs As frmlabs, ByVal text As String) As TreeNode
-        Return AllNodes(CType(Field(labs, "trlabexercise"), TreeView)).First(Function(n) Trim(n.Text) = text)
-    End Function
 
     Private Function LabNode(ByVal conf As frmlabconfiguration, ByVal text As String) As TreeNode
         Return AllNodes(CType(Field(conf, "trlabs"), TreeView)).First(Function(n) n.Text = text)
@@ -284,11 +214,5 @@ Public Class ProfileTests
     ''' <summary>A field of Valrifen's Modsavelabs (a Friend module).</summary>
     Private Function Modsavelabs(ByVal name As String) As Object
         Return GetType(frmlabs).Assembly.GetType("Valrifen.Modsavelabs").GetField(name).GetValue(Nothing)
-    End Function
-
-    Private Function Scalar(ByVal sql As String) As Object
-        Dim cmd = con.CreateCommand()
-        cmd.CommandText = sql
-        Return cmd.ExecuteScalar()
     End Function
 End Class

@@ -44,8 +44,7 @@ Public Class UpdateTests
     Public Sub MiveMexUpdateRunsInstallerAndEnds()
         Using server As New StandInServer(Newer), program As New ProgramOnDisplay("MiveMex.exe", "student1", server)
             ' frmmain opens the exam mode window; its Back leads to the launcher.
-            Dim back = program.WindowAt("&Back")
-            program.Click(back.X + 20, back.Y + 10)
+            program.ClickOn("&Back")
             Dim w = program.WindowAt("Exam Simulator/Lab Simulator")
             program.Click(w.X + 20, w.Y + 12)
             program.Keys(Keys.Down, Keys.Down, Keys.Enter)
@@ -241,9 +240,10 @@ Friend Class ProgramOnDisplay
         Program = Process.Start(psi)
     End Sub
 
-    ''' <summary>The top left corner of the window (or control) with this title, once it is shown.</summary>
+    ''' <summary>The top left corner of the window (or control) with this title, once it is shown and still.</summary>
     Public Function WindowAt(ByVal title As String) As Drawing.Point
         Dim until = DateTime.Now.AddSeconds(20)
+        Dim seen As Drawing.Point? = Nothing
         Do
             Dim info As New Process With {.StartInfo = New ProcessStartInfo("xwininfo", "-display " & display & " -name """ & title & """") With {
                 .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}}
@@ -253,14 +253,29 @@ Friend Class ProgramOnDisplay
             Dim x = Text.RegularExpressions.Regex.Match(shown, "Absolute upper-left X:\s+(-?\d+)")
             Dim y = Text.RegularExpressions.Regex.Match(shown, "Absolute upper-left Y:\s+(-?\d+)")
             If x.Success Then
-                Threading.Thread.Sleep(500)
-                Return New Drawing.Point(CInt(x.Groups(1).Value), CInt(y.Groups(1).Value))
+                ' A window still being laid out moves: its place counts once it has held for half a second.
+                Dim at As New Drawing.Point(CInt(x.Groups(1).Value), CInt(y.Groups(1).Value))
+                If seen.HasValue AndAlso seen.Value = at Then Return at
+                seen = at
+                Threading.Thread.Sleep(300)
             End If
             If DateTime.Now > until OrElse Program.HasExited Then
                 Throw New TimeoutException("no window " & title & If(Program.HasExited, ": the program ended " & Program.StandardOutput.ReadToEnd() & Program.StandardError.ReadToEnd(), ""))
             End If
             Threading.Thread.Sleep(200)
         Loop
+    End Function
+
+    ''' <summary>Clicks into the window (or control) with this title, once it is shown.</summary>
+    Public Sub ClickOn(ByVal title As String)
+        Dim w = WindowAt(title)
+        Click(w.X + 20, w.Y + 10)
+    End Sub
+
+    ''' <summary>The program's exit code once it has ended by itself (within 15 s).</summary>
+    Public Function ExitCode() As Integer
+        If Not Program.WaitForExit(15000) Then Throw New TimeoutException("the program did not end")
+        Return Program.ExitCode
     End Function
 
     ''' <summary>Gives the first button (Yes, OK) of the message box with this title.</summary>
