@@ -144,4 +144,12 @@ Public Class MainWindowTests
             End Try
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ExitEndsTheProgram()
+        Using program As New ProgramOnDisplay("Valrifen-demo.exe", "labsim")
+            program.ClickOn("Exit")
+            Assert.Equal(0, program.ExitCode())
+        End Using
+    End Sub
 End Class

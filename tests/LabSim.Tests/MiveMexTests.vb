@@ -715,4 +715,23 @@ Public Class MiveMexTests
             p.Kill()
         End Try
     End Sub
+
+    <Fact>
+    Public Sub ExamModeExitEndsTheProgram()
+        Using program As New ProgramOnDisplay("MiveMex.exe", "student1")
+            program.ClickOn("E&xit")
+            Assert.Equal(0, program.ExitCode())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LauncherExitEndsTheProgram()
+        Using program As New ProgramOnDisplay("MiveMex.exe", "student1")
+            program.ClickOn("&Back")
+            ' The hidden exam mode window keeps its own E&xit: the launcher's stands left of its Next.
+            Dim nextbutton = program.WindowAt("&Next")
+            program.Click(nextbutton.X - 60, nextbutton.Y + 10)
+            Assert.Equal(0, program.ExitCode())
+        End Using
+    End Sub
 End Class

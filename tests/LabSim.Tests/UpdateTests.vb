@@ -42,10 +42,9 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub MiveMexUpdateRunsInstallerAndEnds()
-        Using server As New StandInServer(Newer), program As New ProgramOnDisplay(server, "MiveMex.exe", "student1")
+        Using server As New StandInServer(Newer), program As New ProgramOnDisplay("MiveMex.exe", "student1", server)
             ' frmmain opens the exam mode window; its Back leads to the launcher.
-            Dim back = program.WindowAt("&Back")
-            program.Click(back.X + 20, back.Y + 10)
+            program.ClickOn("&Back")
             Dim w = program.WindowAt("Exam Simulator/Lab Simulator")
             program.Click(w.X + 20, w.Y + 12)
             program.Keys(Keys.Down, Keys.Down, Keys.Enter)
@@ -89,7 +88,7 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub ValrifenUpdateRunsInstallerAndEnds()
-        Using server As New StandInServer(Newer), program As New ProgramOnDisplay(server, "Valrifen-demo.exe", "labsim")
+        Using server As New StandInServer(Newer), program As New ProgramOnDisplay("Valrifen-demo.exe", "labsim", server)
             ' Simulator, then Help (its first item is Contents) down to Check for Updates.
             Dim w = program.WindowAt("Lab Simulator")
             program.Click(w.X + 20, w.Y + 12)
@@ -219,28 +218,32 @@ Friend Class ProgramOnDisplay
     <DllImport("libXtst.so.6")> Private Shared Function XTestFakeButtonEvent(ByVal d As IntPtr, ByVal button As Integer, ByVal down As Boolean, ByVal delay As IntPtr) As Integer
     End Function
 
-    Public Sub New(ByVal server As StandInServer, ByVal exe As String, ByVal args As String)
+    ''' <summary>Without a server the program runs in bin/ with its settings as they are.</summary>
+    Public Sub New(ByVal exe As String, ByVal args As String, Optional ByVal server As StandInServer = Nothing)
         ' Xvfb picks a free display itself and names it on its output once it is ready.
         xvfb = Process.Start(New ProcessStartInfo("Xvfb", "-displayfd 1 -screen 0 1024x768x24 -nolisten tcp") With {
                              .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True})
         display = ":" & xvfb.StandardOutput.ReadLine()
         xdisplay = XOpenDisplay(display)
         Dim psi As New ProcessStartInfo("mono", """" & IO.Path.Combine(StandInServer.Bin, exe) & """ " & args) With {
-            .WorkingDirectory = server.Folder, .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+            .WorkingDirectory = If(server Is Nothing, StandInServer.Bin, server.Folder), .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
         psi.EnvironmentVariables("DISPLAY") = display
         psi.EnvironmentVariables("MONO_IOMAP") = "all"
-        config = IO.Path.Combine(StandInServer.Bin, exe & ".config")
-        configtext = IO.File.ReadAllText(config)
-        Dim doc As New Xml.XmlDocument
-        doc.Load(config)
-        doc.SelectSingleNode("//appSettings/add[@key='UpdatesUrl']/@value").Value = server.Url & "netsims.xml"
-        doc.Save(config)
+        If server IsNot Nothing Then
+            config = IO.Path.Combine(StandInServer.Bin, exe & ".config")
+            configtext = IO.File.ReadAllText(config)
+            Dim doc As New Xml.XmlDocument
+            doc.Load(config)
+            doc.SelectSingleNode("//appSettings/add[@key='UpdatesUrl']/@value").Value = server.Url & "netsims.xml"
+            doc.Save(config)
+        End If
         Program = Process.Start(psi)
     End Sub
 
-    ''' <summary>The top left corner of the window (or control) with this title, once it is shown.</summary>
+    ''' <summary>The top left corner of the window (or control) with this title, once it is shown and still.</summary>
     Public Function WindowAt(ByVal title As String) As Drawing.Point
         Dim until = DateTime.Now.AddSeconds(20)
+        Dim seen As Drawing.Point? = Nothing
         Do
             Dim info As New Process With {.StartInfo = New ProcessStartInfo("xwininfo", "-display " & display & " -name """ & title & """") With {
                 .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}}
@@ -250,14 +253,29 @@ Friend Class ProgramOnDisplay
             Dim x = Text.RegularExpressions.Regex.Match(shown, "Absolute upper-left X:\s+(-?\d+)")
             Dim y = Text.RegularExpressions.Regex.Match(shown, "Absolute upper-left Y:\s+(-?\d+)")
             If x.Success Then
-                Threading.Thread.Sleep(500)
-                Return New Drawing.Point(CInt(x.Groups(1).Value), CInt(y.Groups(1).Value))
+                ' A window still being laid out moves: its place counts once it has held for half a second.
+                Dim at As New Drawing.Point(CInt(x.Groups(1).Value), CInt(y.Groups(1).Value))
+                If seen.HasValue AndAlso seen.Value = at Then Return at
+                seen = at
+                Threading.Thread.Sleep(300)
             End If
             If DateTime.Now > until OrElse Program.HasExited Then
                 Throw New TimeoutException("no window " & title & If(Program.HasExited, ": the program ended " & Program.StandardOutput.ReadToEnd() & Program.StandardError.ReadToEnd(), ""))
             End If
             Threading.Thread.Sleep(200)
         Loop
+    End Function
+
+    ''' <summary>Clicks into the window (or control) with this title, once it is shown.</summary>
+    Public Sub ClickOn(ByVal title As String)
+        Dim w = WindowAt(title)
+        Click(w.X + 20, w.Y + 10)
+    End Sub
+
+    ''' <summary>The program's exit code once it has ended by itself (within 15 s).</summary>
+    Public Function ExitCode() As Integer
+        If Not Program.WaitForExit(15000) Then Throw New TimeoutException("the program did not end")
+        Return Program.ExitCode
     End Function
 
     ''' <summary>Gives the first button (Yes, OK) of the message box with this title.</summary>
@@ -296,6 +314,6 @@ Friend Class ProgramOnDisplay
         ' Ended as Xvfb expects (TERM), so that it takes its lock file and socket away.
         Process.Start("kill", xvfb.Id.ToString()).WaitForExit()
         xvfb.WaitForExit(5000)
-        IO.File.WriteAllText(config, configtext)
+        If config IsNot Nothing Then IO.File.WriteAllText(config, configtext)
     End Sub
 End Class
