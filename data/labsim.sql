@@ -372,8 +372,6 @@ CREATE TABLE pcipv4prop (
 
 -- pcwirelessconf: wireless PC settings. `select *` ordinals 0-5 and 7 in this order
 -- (Modsavelabs.vb:361-365 ord 2 = SSID, ord 4 = passphrase, 1816-1822 ord 7 = userstatus).
--- frmwirelessnetworkprop.vb:63 updates a column "password", the column is passwd (as in its
--- own insert at :75 and in Modsavelabs), so that update fails until the code is fixed.
 CREATE TABLE pcwirelessconf (
     interfacetype TEXT    NOT NULL DEFAULT '',
     hostname      TEXT    NOT NULL DEFAULT '',
@@ -531,9 +529,6 @@ CREATE TABLE tbl_sim1_expfilepath (
 -- frmwindows10labs.5.vb:638), ord 4 = userans ('NA' = not answered, most reads, e.g.
 -- frmaccountlockoutpolicy.vb:297, frmpasswordpolicy.vb:26, frmwindows10labs.5.vb:145),
 -- ord 6 = subqtype1 (frmwindows10labs.7.vb:17, .8.vb:595, .9.vb:120, also by name).
--- CONFLICT: frmlockoutthreshold.vb:47 and frmwindows10labs.7.vb:70/286/307/352/587/613,
--- .8.vb:270 read the user answer from ord 2 (ported from labcpex_answers, where it is ord 2).
--- Here ord 2 is subqtype, those reads need 4 (or "userans") in the code.
 -- subqid and remarks are not used by the code, they only fill ord 1 and ord 5.
 CREATE TABLE tbl_sim1quesans (
     qid       INTEGER NOT NULL,
@@ -544,9 +539,6 @@ CREATE TABLE tbl_sim1quesans (
     remarks   TEXT    NOT NULL DEFAULT 'NA',
     subqtype1 TEXT    NOT NULL DEFAULT 'NA'
 );
--- Also CONFLICT: MiveMex frmwindows10labs.6.vb:68, .8.vb:301 and .8.vb:335 query
--- `labcpex_answers where qid=.. and subqtype='w10'`, labcpex_answers has no qid/subqtype
--- (answers are written to tbl_sim1quesans), so those queries fail until the code is fixed.
 
 -- ========================================================================================
 -- seed

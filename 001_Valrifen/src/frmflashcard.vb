@@ -40,7 +40,7 @@ Public Class frmflashcard
     End Sub
     Private Sub fetchexplnfor_imagetyp1ques()
         Dim cmdfetchExpln As New OleDbCommand("select Expln from DragNDrop_Imagetype1qus where Qid=? and SubQID=?", con)
-        ' OLE DB binds ? markers by position, so Qid must be added before SubId.
+        ' OLE DB binds ? markers by position, so Qid must be added before SubQID.
         cmdfetchExpln.Parameters.AddWithValue("?", lab_ind)
         cmdfetchExpln.Parameters.AddWithValue("?", inttmpval)
         Dim dr_fetchExpln As OleDbDataReader

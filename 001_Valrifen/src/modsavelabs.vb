@@ -843,7 +843,7 @@ Module Modsavelabs
                         strlabeltext = Trim(lbldragans(intind).Text)
                         stranswer = reader("Answer")
                         If strlabeltext <> "" Then
-                            ' "Placeholder" means nothing was dropped there. Storing 0 keeps that
+                            ' "PlaceHolder" means nothing was dropped there. Storing 0 keeps that
                             ' slot from ever matching, because checkansfor_dragdroptype1ques
                             ' grades only rows whose dispcoranssrno is not 0.
                             ' delete_labtype_entries resets AnsSel to the same 0.
@@ -2882,16 +2882,22 @@ Module Modsavelabs
     ''' a lab's own answer file refills them when it loads.
     ''' </summary>
     Public Sub delete_wirelesstabledet()
+        Dim cmd As OleDb.OleDbCommand
         For Each strtable As String In {"pcipv4prop", "pcwirelessconf", "accpoint_setup_autoconfdhcp", "accpoint_setup_staticip",
                                         "accpoint_wireless", "dhcpserver_tbl", "accpoint_macfilter", "dhcp_userlogin"}
-            Call New OleDb.OleDbCommand("delete * from " & strtable, con).ExecuteNonQuery()
+            cmd = New OleDb.OleDbCommand("delete * from " & strtable, con)
+            cmd.ExecuteNonQuery()
         Next
-        Call New OleDb.OleDbCommand("update waptypeques set labsuccess = No , userans='UA'", con).ExecuteNonQuery()
+        cmd = New OleDb.OleDbCommand("update waptypeques set labsuccess = No , userans='UA'", con)
+        cmd.ExecuteNonQuery()
     End Sub
     ''' <summary>Clears the user's answers of every control-panel lab.</summary>
     Public Sub del_cptable_entry()
-        Call New OleDb.OleDbCommand("update labcpex_answers set labuseranswers='NA'", con).ExecuteNonQuery()
-        Call New OleDb.OleDbCommand("update tbl_sim1quesans set userans='NA' where qid in (select labind from labcpex_answers)", con).ExecuteNonQuery()
+        Dim cmd As OleDb.OleDbCommand
+        cmd = New OleDb.OleDbCommand("update labcpex_answers set labuseranswers='NA'", con)
+        cmd.ExecuteNonQuery()
+        cmd = New OleDb.OleDbCommand("update tbl_sim1quesans set userans='NA' where qid in (select labind from labcpex_answers)", con)
+        cmd.ExecuteNonQuery()
     End Sub
     ''' <summary>Clears the answers of every lab, by its type.</summary>
     Public Sub delete_tableentry()

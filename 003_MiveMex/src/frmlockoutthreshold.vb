@@ -43,7 +43,7 @@ Public Class frmlockoutthreshold
         re = com.ExecuteReader
         If re.HasRows Then
             re.Read()
-            ' Column 2 of the first matching row is read as the stored answer.
+            ' userans (ordinal 4) of the first matching row is read as the stored answer.
             strans = re(4)
         End If
         re.Close()

@@ -70,8 +70,8 @@ Partial Public Class frmwindows10labs
 
         If objdr.HasRows = True Then
             objdr.Read()
-            ' Only the first matching row is read, and the answer is taken from the column at
-            ' ordinal 2.
+            ' Only the first matching row is read, and the answer is taken from userans (ordinal
+            ' 4).
             strans = objdr(4)
         End If
         objdr.Close()

@@ -259,8 +259,6 @@ Partial Public Class frmwindows10labs
     Private Sub fetch_ans_selected_newvolume()
         Dim labans As String = ""
 
-        ' This restore reads tbl_sim1quesans, while the OneDrive and Teams restores read
-        ' labcpex_answers.
         Dim cmd1 As OleDbCommand = New OleDbCommand("select * from tbl_sim1quesans where qid=? and subqtype='w10'", con)
         cmd1.Parameters.AddWithValue("@qid", CInt(gintqid))
         Dim dr As OleDbDataReader = cmd1.ExecuteReader

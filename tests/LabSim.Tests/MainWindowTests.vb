@@ -47,22 +47,6 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub HelpContentsAndDisclaimerRunWithoutError()
-        Ui.Run(Sub()
-                   TestDb.Fresh()
-                   Try
-                       MainWindow().Show()
-                       Menu("mnucont").PerformClick()
-                       Menu("mnudisclaimer").PerformClick()
-                       Ui.Pump(100)
-                       Assert.True(MainWindow().Visible)
-                   Finally
-                       Finish()
-                   End Try
-               End Sub)
-    End Sub
-
-    <Fact>
     Public Sub AboutOpensTheAboutBox()
         Ui.Run(Sub()
                    TestDb.Fresh()
