@@ -70,7 +70,7 @@ Module Modsavelabs
                 procto_verifyimagematchtypeans()
             Case "w7"
                 check_windows7lab()
-            Case "WAP", "WAP1"
+            Case "WAP", "WAP1", "WAP2"
                 check_ansfor_waptypeques()
             Case "CP"
                 check_ansfor_controlpanellabs()
@@ -992,7 +992,7 @@ Module Modsavelabs
             Case "w7"
                 cmd = New OleDb.OleDbCommand("update waptypeques set userans='UA'", con)
                 cmd.ExecuteNonQuery()
-            Case "WAP", "WAP1"
+            Case "WAP", "WAP1", "WAP2"
 
                 delete_wirelesstabledet()
 

@@ -154,6 +154,26 @@ Public Class NetworkLabTests
     End Sub
 
     <Fact>
+    Public Sub CommandPromptLabIsGradedOnClose()
+        Ui.Run(Sub()
+                   Dim prompt = LoadLab(Of Frmcmdprompt)(10, "WAP2")
+                   ClickDevice(prompt, 10, 130)
+                   Dim wireless = Ui.OpenForm(Of frmwirelessnetworkprop)()
+                   Ctl(Of TextBox)(wireless, "txtnetname").Text = "CorpNet"
+                   Ctl(Of ComboBox)(wireless, "cmbencryption").SelectedItem = "WPA2 - PSK"
+                   Ctl(Of TextBox)(wireless, "txtweppassword").Text = "pass1"
+                   Ctl(Of Button)(wireless, "butok").PerformClick()
+                   Dim ipv4 = Ui.OpenForm(Of frmipv4properties)()
+                   Ctl(Of TextBox)(ipv4, "txtipadd").Text = "192.168.1.20"
+                   Ctl(Of TextBox)(ipv4, "txtsubnetmask").Text = "255.255.255.0"
+                   Ctl(Of Button)(ipv4, "butok").PerformClick()
+                   prompt.Close()
+                   Assert.Equal("1/1", LabState(10))
+                   Ui.CloseAll()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AccessPointLabIsGradedAndRestoredFromItsFile()
         Ui.Run(Sub()
                    Dim ap = LoadLab(Of frmaccesspoint)(8, "WAP")
