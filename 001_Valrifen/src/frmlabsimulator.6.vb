@@ -487,7 +487,7 @@ Partial Public Class frmlabsimulator
         Dim cmd_fetch As OleDbCommand
         Dim dr_fetch As OleDbDataReader
 
-        cmd_fetch = New OleDbCommand("select imgpathoriginal from DragNDrop_Imagetype1qus where Qid=" & lab_ind, con)
+        cmd_fetch = New OleDbCommand("select imgpathoriginal from DragNDrop_Imagetype1qus where Qid=" & lab_ind & " and SubQid=" & intsubqid, con)
         dr_fetch = cmd_fetch.ExecuteReader
         If dr_fetch.HasRows Then
 

@@ -259,6 +259,22 @@ Public Class DragDropLabTests
     End Sub
 
     <Fact>
+    Public Sub Dti1EnlargedExhibitIsTheSubQuestions()
+        Ui.Run(Sub()
+                   TestDb.Fresh()
+                   Dim f = OpenLab(4, "DTI1")
+                   DragTo(Field(Of PictureBox())(f, "picopt")(0), 80, 140)
+                   Ctl(Of Button)(f, "butnext").PerformClick()
+                   Dim shown As Color
+                   Modal(Of frmimageresize)(Sub() Raise(Ctl(Of PictureBox)(f, "picdragdrop"), "OnDoubleClick", EventArgs.Empty),
+                                            Sub(r) shown = CType(Ctl(Of PictureBox)(r, "picimage").Image, Bitmap).GetPixel(10, 10))
+                   ' dti1_exhibit2.png, sub-question 2's exhibit (the first one's is blue-grey)
+                   Assert.Equal(Color.FromArgb(240, 220, 210), shown)
+                   f.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub Dti1ShowAnswerThenResetStartsAgain()
         Ui.Run(Sub()
                    TestDb.Fresh()
