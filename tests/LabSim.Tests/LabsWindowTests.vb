@@ -204,7 +204,12 @@ Public Class LabsWindowTests
                    Try
                        Dim labs = OpenLabs()
                        Assert.EndsWith("A+ Manual.pdf", labs.adobereader.src)
-                       Assert.Equal("%PDF", IO.File.ReadAllText(labs.adobereader.src).Substring(0, 4))
+                       Dim pdf = IO.File.ReadAllText(labs.adobereader.src)
+                       Assert.Equal("%PDF", pdf.Substring(0, 4))
+                       ' every lab's destination in the list (labpath=A+Manual.pdf #labN) is in the decrypted manual
+                       For Each labpath In IO.File.ReadAllLines(IO.Path.Combine(App_path(), "labs-sim.txt")).Where(Function(l) l.StartsWith("labpath="))
+                           Assert.Contains("(" & labpath.Split("#"c)(1) & ")", pdf)
+                       Next
                        ClickNode(labs, "Networking", MouseButtons.Left)
                        Assert.Equal("networking", labs.adobereader.NamedDest)
                    Finally
