@@ -9,10 +9,10 @@ Imports MiveMex
 ''' </summary>
 Public Class UpdateTests
     ' The code compares with the program's version (My.Application.Info.Version, which Ui points
-    ' at the program's assembly); the stand-in announces that one or a newer.
+    ' at the program's assembly); the stand-in announces that one or one newer than both programs'.
     Shared ReadOnly Running As Version = GetType(frmexnetsim).Assembly.GetName().Version
     Shared ReadOnly Same As String = Running.ToString(3)
-    Shared ReadOnly Newer As String = (Running.Major + 1) & ".0.0"
+    Shared ReadOnly Newer As String = (Math.Max(Running.Major, GetType(Valrifen.frmlabsimmain).Assembly.GetName().Version.Major) + 1) & ".0.0"
 
     Private Shared Function CheckForUpdates(ByVal f As Form, ByVal menu As String) As ToolStripMenuItem
         Dim strip = f.Controls.OfType(Of MenuStrip)().First()
@@ -120,7 +120,8 @@ Public Class UpdateTests
 
     <Fact>
     Public Sub ValrifenSameVersionIsLatest()
-        Using server As New StandInServer(Same)
+        ' Valrifen is 4.1.0, the version its main window shows.
+        Using server As New StandInServer("4.1.0")
             Ui.Run(Sub()
                        TestDb.Fresh()
                        Dim f As New Valrifen.frmlabsimmain
