@@ -2,7 +2,8 @@ Imports System.Data.OleDb
 
 ''' <summary>
 ''' The exam mode window: lists the sim questions of tbl_sim1quesans and opens them, their
-''' correct answers and, with rdoprevreport, the previous report.
+''' correct answers and, with rdoprevreport, the previous report. Rows under a lab's index
+''' (labex_expln.labind) hold the answers of Valrifen's CP labs, not questions: both leave them out.
 ''' </summary>
 Public Class frmmode
     ' The qid and subqtype of each listed question, in the order of lstques.
@@ -11,7 +12,7 @@ Public Class frmmode
 
     Private Sub frmmode_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         lbluser.Text = "User: " & gstrsuser
-        Dim cmd As New OleDbCommand("select qid, subqtype from tbl_sim1quesans order by qid", con)
+        Dim cmd As New OleDbCommand("select qid, subqtype from tbl_sim1quesans where qid not in (select labind from labex_expln) order by qid", con)
         Dim dr As OleDbDataReader = cmd.ExecuteReader()
         While dr.Read()
             qids.Add(CInt(dr(0)))
@@ -61,7 +62,7 @@ Public Class frmmode
     ''' <summary>Each question's stored answer against the correct one.</summary>
     Private Function previous_report() As String
         Dim strreport As String = ""
-        Dim cmd As New OleDbCommand("select * from tbl_sim1quesans order by qid", con)
+        Dim cmd As New OleDbCommand("select * from tbl_sim1quesans where qid not in (select labind from labex_expln) order by qid", con)
         Dim dr As OleDbDataReader = cmd.ExecuteReader()
         While dr.Read()
             Dim strresult As String = "Correct"

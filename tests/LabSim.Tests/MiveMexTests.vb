@@ -522,6 +522,19 @@ Public Class MiveMexTests
     ' ---- show answer, previous report, launcher ----
 
     <Fact>
+    Public Sub ExamListAndReportHoldTheExamQuestionsOnly()
+        Ui.Run(Sub()
+                   TestDb.Fresh()
+                   Dim mode As New frmmode
+                   mode.Show()
+                   CType(Ctl(mode, "rdoprevreport"), RadioButton).Checked = True
+                   For Each lines In {CType(Ctl(mode, "lstques"), ListBox).Items.Cast(Of String)(), Ctl(mode, "txtreport").Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)}
+                       Assert.Equal(Enumerable.Range(101, 33).Where(Function(q) q < 105 Or q > 110), lines.Select(Function(l) CInt(l.Split(" "c)(1))))
+                   Next
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ShowAnswerCyclesTheCorrectAnswerImages()
         Ui.Run(Sub()
                    TestDb.Fresh()
