@@ -65,6 +65,8 @@ Public Class ControlPanelLabTests
             x = CInt(dr(0)) + 1
             y = CInt(dr(1)) + 1
         End Using
+        ' The mouse reaches only a region that no visible control (the search box …) covers.
+        Assert.False(TypeOf f.GetChildAtPoint(New Drawing.Point(Ctl(f, pic).Left + x, Ctl(f, pic).Top + y), GetChildAtPointSkip.Invisible) Is TextBox, region & " lies under a text box")
         Raise(Ctl(f, pic), "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, x, y, 0))
         If dbl Then Raise(Ctl(f, pic), "OnDoubleClick", EventArgs.Empty)
         Ui.Pump(50)
@@ -103,6 +105,7 @@ Public Class ControlPanelLabTests
                                         toname(f)
                                         Ctl(f, "txtsearch").Text = v
                                         Click(f, "picwupdate", "remotedesktopcon5")
+                                        Click(f, "picwupdate", "remotedesktopcon3")
                                     End Sub,
                                     Function(f)
                                         toname(f)

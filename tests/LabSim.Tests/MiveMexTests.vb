@@ -51,6 +51,8 @@ Public Class MiveMexTests
             y = CInt(dr(1))
         End Using
         Dim pic = f.Controls.OfType(Of PictureBox)().First(Function(c) {"picwupdate", "picacclockpolicy", "picmobdev"}.Contains(c.Name))
+        ' The mouse reaches only a region that no visible control (the search box …) covers.
+        Assert.Same(pic, f.GetChildAtPoint(New Drawing.Point(pic.Left + x, pic.Top + y), GetChildAtPointSkip.Invisible))
         Raise(pic, "OnMouseDown", New MouseEventArgs(button, 1, x, y, 0))
     End Sub
 
