@@ -504,6 +504,7 @@ Public Class MiveMexTests
                    Dim f = Start(132)
                    Click(f, "uninstallapp1")
                    Click(f, "uninstallapp5")
+                   Assert.True(f.ClientRectangle.Contains(Ctl(f, "paneluninstall").Bounds))
                    CType(Ctl(f, "butuninstall"), Button).PerformClick()
                    Assert.Equal("uninstall", Answer(132))
                End Sub)
