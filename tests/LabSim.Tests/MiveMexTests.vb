@@ -51,6 +51,8 @@ Public Class MiveMexTests
             y = CInt(dr(1))
         End Using
         Dim pic = f.Controls.OfType(Of PictureBox)().First(Function(c) {"picwupdate", "picacclockpolicy", "picmobdev"}.Contains(c.Name))
+        ' The mouse reaches only a region that no visible control (the search box …) covers.
+        Assert.Same(pic, f.GetChildAtPoint(New Drawing.Point(pic.Left + x, pic.Top + y), GetChildAtPointSkip.Invisible))
         Raise(pic, "OnMouseDown", New MouseEventArgs(button, 1, x, y, 0))
     End Sub
 
@@ -502,6 +504,7 @@ Public Class MiveMexTests
                    Dim f = Start(132)
                    Click(f, "uninstallapp1")
                    Click(f, "uninstallapp5")
+                   Assert.True(f.ClientRectangle.Contains(Ctl(f, "paneluninstall").Bounds))
                    CType(Ctl(f, "butuninstall"), Button).PerformClick()
                    Assert.Equal("uninstall", Answer(132))
                End Sub)
@@ -520,6 +523,19 @@ Public Class MiveMexTests
     End Sub
 
     ' ---- show answer, previous report, launcher ----
+
+    <Fact>
+    Public Sub ExamListAndReportHoldTheExamQuestionsOnly()
+        Ui.Run(Sub()
+                   TestDb.Fresh()
+                   Dim mode As New frmmode
+                   mode.Show()
+                   CType(Ctl(mode, "rdoprevreport"), RadioButton).Checked = True
+                   For Each lines In {CType(Ctl(mode, "lstques"), ListBox).Items.Cast(Of String)(), Ctl(mode, "txtreport").Text.Split({vbCrLf}, StringSplitOptions.RemoveEmptyEntries)}
+                       Assert.Equal(Enumerable.Range(101, 33).Where(Function(q) q < 105 Or q > 110), lines.Select(Function(l) CInt(l.Split(" "c)(1))))
+                   Next
+               End Sub)
+    End Sub
 
     <Fact>
     Public Sub ShowAnswerCyclesTheCorrectAnswerImages()
