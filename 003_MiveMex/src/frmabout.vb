@@ -6,7 +6,7 @@ Public Class frmabout
         Dim info As New ApplicationServices.AssemblyInfo(asm)
         Me.Text = "About " & info.Title
         lblproduct.Text = info.ProductName
-        lblversion.Text = "Version " & info.Version.ToString
+        lblversion.Text = "Version " & info.Version.ToString(3)
         lblcopyright.Text = info.Copyright
     End Sub
 
