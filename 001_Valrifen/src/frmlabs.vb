@@ -568,6 +568,7 @@ Public Class frmlabs
     Private Sub mnureg_Click(sender As Object, e As EventArgs) Handles mnureg.Click
         Dim frmreg As New frmhelpregister
         frmreg.ShowDialog()
+        frmreg.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
     End Sub
 
     Private Sub mnudiscl_Click(sender As Object, e As EventArgs) Handles mnudiscl.Click
@@ -763,6 +764,7 @@ Public Class frmlabs
                 ' lab is recoloured only after it closes.
                 Dim frmvw As New frmviewandloadlab
                 frmvw.ShowDialog()
+                frmvw.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
                 trlabexercise.SelectedNode = e.Node
                 trlabexercise.Select()
                 view_labmanual()
@@ -2282,6 +2284,7 @@ Public Class frmlabs
             procto_closeforms()
             Dim frmuslogins As New frmuserlogin("a")
             frmuslogins.ShowDialog()
+            frmuslogins.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
         Else
             MsgBox("Lab configuration module is already opened")
         End If
@@ -2294,6 +2297,7 @@ Public Class frmlabs
             procto_closeforms()
             Dim frmuslogins As New frmuserlogin("e")
             frmuslogins.ShowDialog()
+            frmuslogins.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
         Else
             MsgBox("Lab configuration module is already opened")
         End If
@@ -2309,6 +2313,7 @@ Public Class frmlabs
         procto_closeforms()
         Dim frmselp As New frmselectprofiles
         frmselp.ShowDialog()
+        frmselp.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
     End Sub
     ''' <summary>
     ''' Re-evaluates a section once per labname line, using the section name and NumberOfLabs read

@@ -134,6 +134,7 @@ Public Class frmlabsimmain
     Private Sub mnureg_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles mnureg.Click
         Dim frm As New frmhelpregister
         frm.ShowDialog()
+        frm.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
     End Sub
 
     Private Sub butexit_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butexit.Click
@@ -226,8 +227,10 @@ Public Class frmlabsimmain
                 Dim frmDownload As New frmdownload
                 frmDownload.url = Trim(DwLink)
                 frmDownload.ShowDialog()
+                Dim blncancel As Boolean = frmDownload.DwCancel
+                frmDownload.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
                 Me.Hide()
-                If frmDownload.DwCancel = True Then
+                If blncancel = True Then
                     MsgBox("Download cancelled by user", MsgBoxStyle.Information, "Download Updates Cancelled")
                     Me.Show()
                     Exit Sub

@@ -531,10 +531,12 @@ Partial Public Class frmlabsimulator
         If strhtmlpath <> "" And strhtmlpath <> "NA" Then
             Dim frmhtmlflash As New frmhtmlflashcard(intsubqid)
             frmhtmlflash.ShowDialog()
+            frmhtmlflash.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
         Else
 
             Dim frmflash As New frmflashcard(intsubqid)
             frmflash.ShowDialog()
+            frmflash.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
         End If
 
     End Sub

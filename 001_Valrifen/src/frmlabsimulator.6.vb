@@ -472,6 +472,7 @@ Partial Public Class frmlabsimulator
             Dim frmimgresize = New frmimageresize(strdrhsimagepath)
 
             frmimgresize.ShowDialog()
+            frmimgresize.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
             ' saveandverifylab runs only if gblnverify is True once the modal dialog has closed.
             If gblnverify = True Then
                 saveandverifylab()
@@ -499,6 +500,7 @@ Partial Public Class frmlabsimulator
         Dim frmimgresize = New frmimageresize(imgpath)
 
         frmimgresize.ShowDialog()
+        frmimgresize.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
     End Sub
     Private Sub picdragdrop_MouseDown(sender As Object, e As MouseEventArgs) Handles picdragdrop.MouseDown
         If lab_type = "HS" Then
@@ -526,6 +528,7 @@ Partial Public Class frmlabsimulator
                     Dim frmimgresize = New frmimageresize(strdrhsimagepath)
 
                     frmimgresize.ShowDialog()
+                    frmimgresize.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
                     If gblnverify = True Then
                         saveandverifylab()
                     End If

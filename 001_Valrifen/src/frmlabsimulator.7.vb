@@ -84,6 +84,7 @@ Partial Public Class frmlabsimulator
     Private Sub lblfeedback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblfeedback.Click
         Dim obj As New frmsendfeedback
         obj.ShowDialog()
+        obj.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
     End Sub
 
     ''' <summary>Turns the option picture the menu was opened on (frmlabsimulator1's rot90*).</summary>

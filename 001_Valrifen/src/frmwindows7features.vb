@@ -59,9 +59,11 @@ Public Class frmwindows7features
         If lstdevices.Text = "Generic PnP Monitor" Then
             Dim frmdd As New frmdriverdetails
             frmdd.ShowDialog()
+            frmdd.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
         ElseIf lstdevices.Text = "Intel(R) HD Graphics" Then
             Dim frmdd1 As New frmdriverdetails1
             frmdd1.ShowDialog()
+            frmdd1.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
         End If
     End Sub
 

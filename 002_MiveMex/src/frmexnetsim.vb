@@ -48,6 +48,7 @@ Public Class frmexnetsim
     Private Sub mnuabout_Click(sender As Object, e As EventArgs) Handles mnuabout.Click
         Dim objfrm = New frmabout
         objfrm.ShowDialog()
+        objfrm.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
     End Sub
 
     Private Sub mnucheckforupdates_Click(sender As Object, e As EventArgs) Handles mnucheckforupdates.Click

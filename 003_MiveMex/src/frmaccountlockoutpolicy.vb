@@ -247,11 +247,13 @@ Public Class frmaccountlockoutpolicy
                 Thread.Sleep(1000)
                 Dim newprt As New frmlockoutthreshold
                 newprt.ShowDialog()
+                newprt.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
             End If
             If devname = "alc9" Then
                 Thread.Sleep(1000)
                 Dim newprt As New frmpasswordpolicy
                 newprt.ShowDialog()
+                newprt.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
             End If
 
         End If

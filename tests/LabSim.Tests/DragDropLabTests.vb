@@ -343,8 +343,10 @@ Public Class DragDropLabTests
         Ui.Run(Sub()
                    TestDb.Fresh()
                    Dim f = OpenLab(6, "DTMI")
-                   Dim fb = Modal(Of frmsendfeedback)(Sub() Raise(Ctl(Of Label)(f, "lblfeedback"), "OnClick", EventArgs.Empty))
-                   Assert.Equal("SE-A+Labsim : 6", Ctl(Of TextBox)(fb, "txtsubject").Text)
+                   Dim subject As String = Nothing
+                   Modal(Of frmsendfeedback)(Sub() Raise(Ctl(Of Label)(f, "lblfeedback"), "OnClick", EventArgs.Empty),
+                                             Sub(fb) subject = Ctl(Of TextBox)(fb, "txtsubject").Text)
+                   Assert.Equal("SE-A+Labsim : 6", subject)
                    Ctl(Of Button)(f, "butexit").PerformClick()
                    Assert.True(f.IsDisposed)
                    Assert.True(CBool(TestDb.Scalar("select last_attempted from labex_expln where labind=6")))

@@ -129,6 +129,20 @@ Public Class ProfileTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub SelectProfilesDialogIsDisposedOnceClosed()
+        Ui.Run(Sub()
+                   Dim labs = OpenLabs()
+                   Dim dialog As frmselectprofiles = Nothing
+                   WhenShown(Of frmselectprofiles)(Sub(f)
+                                                       dialog = f
+                                                       f.Close()
+                                                   End Sub)
+                   ClickMenu(labs, "mnuselectprofiles")
+                   Assert.True(dialog.IsDisposed)
+               End Sub)
+    End Sub
+
     ''' <summary>Closes what a test left open (LabsUi.Finish).</summary>
     Public Sub Dispose() Implements IDisposable.Dispose
         Ui.Run(AddressOf Finish)
