@@ -100,7 +100,9 @@ Public Class frmwirelessnetworkprop
                 ' Only a user close runs this. The original e.Cancel is put back, so the close
                 ' goes ahead unless it was already cancelled.
                 Dim stopservice As Boolean = e.Cancel
-                Me.Dispose(False)
+                ' Hide, not Dispose(False): under Mono that marks the form disposed but keeps its window,
+                ' which the close then never takes down.
+                Me.Hide()
 
                 e.Cancel = stopservice
             Case CloseReason.WindowsShutDown

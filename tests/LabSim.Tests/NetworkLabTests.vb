@@ -103,6 +103,7 @@ Public Class NetworkLabTests
                        Ctl(Of ComboBox)(wireless, "cmbencryption").SelectedItem = "WPA2 - PSK"
                        Ctl(Of TextBox)(wireless, "txtweppassword").Text = "pass1"
                        Ctl(Of Button)(wireless, "butok").PerformClick()
+                       Assert.False(wireless.IsHandleCreated)  ' OK takes the window down
                    Next
                    Assert.Equal(10, lab_ind)
                    Assert.Equal("CorpNet2/pass1", TestDb.Scalar("select netname || '/' || passwd from pcwirelessconf where hostname='WPC1' and qid=10"))
