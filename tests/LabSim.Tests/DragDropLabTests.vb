@@ -154,6 +154,24 @@ Public Class DragDropLabTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub DtmLabelsHaveRoomForTheirTextUnderTheProgramsTextRendering()
+        Ui.Run(Sub()
+                   TestDb.Fresh()
+                   ' Valrifen's Main sets the default text rendering from My.MyApplication.
+                   Dim app = GetType(frmlabs).Assembly.GetType("Valrifen.My.MyApplication")
+                   Application.SetCompatibleTextRenderingDefault(CBool(app.GetProperty("UseCompatibleTextRendering", Flags Or BindingFlags.Static Or BindingFlags.FlattenHierarchy).GetValue(Nothing)))
+                   Try
+                       Dim f = OpenLab(1, "DTM")
+                       Dim opt = Field(Of Label())(f, "lbldragtype2qus")(0)
+                       Assert.True(opt.ClientSize.Height >= opt.Font.Height, opt.Size.ToString())
+                       f.Close()
+                   Finally
+                       Application.SetCompatibleTextRenderingDefault(True)
+                   End Try
+               End Sub)
+    End Sub
+
     ' --- DTM1 -------------------------------------------------------------------------------
 
     <Fact>
