@@ -154,6 +154,24 @@ Public Class DragDropLabTests
                End Sub)
     End Sub
 
+    <Fact>
+    Public Sub DtmLabelsHaveRoomForTheirTextUnderTheProgramsTextRendering()
+        Ui.Run(Sub()
+                   TestDb.Fresh()
+                   ' Valrifen's Main sets the default text rendering from My.MyApplication.
+                   Dim app = GetType(frmlabs).Assembly.GetType("Valrifen.My.MyApplication")
+                   Application.SetCompatibleTextRenderingDefault(CBool(app.GetProperty("UseCompatibleTextRendering", Flags Or BindingFlags.Static Or BindingFlags.FlattenHierarchy).GetValue(Nothing)))
+                   Try
+                       Dim f = OpenLab(1, "DTM")
+                       Dim opt = Field(Of Label())(f, "lbldragtype2qus")(0)
+                       Assert.True(opt.ClientSize.Height >= opt.Font.Height, opt.Size.ToString())
+                       f.Close()
+                   Finally
+                       Application.SetCompatibleTextRenderingDefault(True)
+                   End Try
+               End Sub)
+    End Sub
+
     ' --- DTM1 -------------------------------------------------------------------------------
 
     <Fact>
@@ -359,8 +377,10 @@ Public Class DragDropLabTests
         Ui.Run(Sub()
                    TestDb.Fresh()
                    Dim f = OpenLab(6, "DTMI")
-                   Dim fb = Modal(Of frmsendfeedback)(Sub() Raise(Ctl(Of Label)(f, "lblfeedback"), "OnClick", EventArgs.Empty))
-                   Assert.Equal("SE-A+Labsim : 6", Ctl(Of TextBox)(fb, "txtsubject").Text)
+                   Dim subject As String = Nothing
+                   Modal(Of frmsendfeedback)(Sub() Raise(Ctl(Of Label)(f, "lblfeedback"), "OnClick", EventArgs.Empty),
+                                             Sub(fb) subject = Ctl(Of TextBox)(fb, "txtsubject").Text)
+                   Assert.Equal("SE-A+Labsim : 6", subject)
                    Ctl(Of Button)(f, "butexit").PerformClick()
                    Assert.True(f.IsDisposed)
                    Assert.True(CBool(TestDb.Scalar("select last_attempted from labex_expln where labind=6")))
