@@ -122,15 +122,18 @@ Public Class frmlabsimulator1
     Private Sub lblfeedback_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles lblfeedback.Click
         Dim obj As New frmsendfeedback
         obj.ShowDialog()
+        obj.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
     End Sub
 
     Private Sub butflashcard_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butflashcard.Click
         If strhtmlpath <> "" And strhtmlpath <> "NA" Then
             Dim frmhtmlflash As New frmhtmlflashcard(intsubqid)
             frmhtmlflash.ShowDialog()
+            frmhtmlflash.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
         Else
             Dim frmflash As New frmflashcard(intsubqid)
             frmflash.ShowDialog()
+            frmflash.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
         End If
     End Sub
 
@@ -1206,6 +1209,7 @@ Public Class frmlabsimulator1
         Dim frm_img_res As frmimageresize
         frm_img_res = New frmimageresize(strimglistpath)
         frm_img_res.ShowDialog()
+        frm_img_res.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
     End Sub
     Private Sub picsubopt3_doubleclick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs)
         Dim PB1 As PictureBox = CType(sender, PictureBox)
@@ -1225,6 +1229,7 @@ Public Class frmlabsimulator1
         Dim frm_img_res As frmimageresize
         frm_img_res = New frmimageresize(strimglistpath)
         frm_img_res.ShowDialog()
+        frm_img_res.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
     End Sub
 
     Private Sub proctoadd_imageoptionsto_secpanel(ByVal i As Integer, ByVal strimgpath As String, ByVal intimgtag As Integer, ByVal strsubqtype As String, ByVal xy As Integer)
@@ -1305,6 +1310,7 @@ Public Class frmlabsimulator1
         Dim frm_img_res As frmimageresize
         frm_img_res = New frmimageresize(strimglistpath)
         frm_img_res.ShowDialog()
+        frm_img_res.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
     End Sub
     Private Sub picsubopt1_mousedown(ByVal sender As Object, ByVal e As MouseEventArgs)
         Dim pb As PictureBox = CType(sender, PictureBox)
@@ -1490,6 +1496,7 @@ Public Class frmlabsimulator1
         Dim frm_img_res As frmimageresize
         frm_img_res = New frmimageresize(strimglistpath)
         frm_img_res.ShowDialog()
+        frm_img_res.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
 
     End Sub
 

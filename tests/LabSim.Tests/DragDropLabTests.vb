@@ -390,13 +390,13 @@ Public Class DragDropLabTests
     ' --- DTI2 (frmlabsimulator1) ----------------------------------------------------------------
 
     <Fact>
-    Public Sub Dti2FlashCardIsTheHtmlCard()
+    Public Sub Dti2FlashCardIsTheHtmlCardDisposedOnceClosed()
         Ui.Run(Sub()
                    TestDb.Fresh()
                    Dim f = OpenLab(7, "DTI2")
                    Dim but = Ctl(Of Button)(f, "butflashcard")
                    Assert.True(but.Visible)
-                   Assert.NotNull(Modal(Of frmhtmlflashcard)(Sub() but.PerformClick()))
+                   Assert.True(Modal(Of frmhtmlflashcard)(Sub() but.PerformClick()).IsDisposed)
                    f.Close()
                End Sub)
     End Sub
