@@ -1259,9 +1259,9 @@ Public Class frmlabs
                 For Each nnode In ntreenode1.Nodes
                     strsectioname = nnode.Text
                     strsectioname = Trim(strsectioname)
-                    ' The node is found by lab_name but its state is read by lab_ind, so the two
-                    ' must refer to the same lab.
-                    If strsectioname = Trim(lab_name) Then
+                    ' The node is found by lab_ind, as its state is read: a right-click moves
+                    ' lab_name to the clicked lab while lab_ind stays on the loaded one.
+                    If strsectioname = Trim(fetch_labname_forlabindex(lab_ind)) Then
                         tmplastattemp = check_lab_attempted(lab_ind)
                         If tmplastattemp = "lc" Then
                             nnode.ForeColor = Color.LightGreen

@@ -296,6 +296,26 @@ Public Class LabsWindowTests
     End Sub
 
     <Fact>
+    Public Sub ARightClickedLabKeepsItsOwnStateWhenTheLabsWindowIsActivated()
+        Ui.Run(Sub()
+                   TestDb.Fresh()
+                   Try
+                       SeedStates()
+                       Dim labs = OpenLabs()
+                       ChooseLab(labs, "Windows 7 features", "butloadlab")
+                       Ui.Answers.Enqueue("Yes")
+                       PopupItem(labs, "User account settings", "mnuresetlabs")
+                       Assert.Equal(Color.Black, Node(labs, "User account settings").ForeColor)
+                       Activated(labs)
+                       Assert.Equal(Color.Black, Node(labs, "User account settings").ForeColor)
+                       Assert.Equal(Color.Orange, Node(labs, "Windows 7 features").ForeColor)
+                   Finally
+                       Finish()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub RightClickViewJumpsTheManualToTheLab()
         Ui.Run(Sub()
                    TestDb.Fresh()
