@@ -765,6 +765,10 @@ Public Class frmlabs
                 Dim frmvw As New frmviewandloadlab
                 frmvw.ShowDialog()
                 frmvw.Dispose() ' Under Mono its finalizer's Dispose(False) would lay out the owner off the UI thread and crash
+                ' Under Mono a form disabled by the dialog drops the deactivation that reaches it, so with a lab
+                ' window opened from the dialog this form still counts as active and raises no Activated when the
+                ' lab closes: hand it the deactivation (WM_ACTIVATE, WA_INACTIVE) now that it is enabled again.
+                If Form.ActiveForm IsNot Me Then WndProc(Message.Create(Handle, &H6, IntPtr.Zero, IntPtr.Zero))
                 trlabexercise.SelectedNode = e.Node
                 trlabexercise.Select()
                 view_labmanual()

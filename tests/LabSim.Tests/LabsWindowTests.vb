@@ -106,6 +106,15 @@ Public Module LabsUi
         GetType(Form).GetMethod("OnActivated", Flags).Invoke(labs, {EventArgs.Empty})
     End Sub
 
+    ''' <summary>
+    ''' The WM_ACTIVATE that a window manager hands the labs window as the focus leaves it (active
+    ''' False) or comes back (True); Xvfb here has none, so the test hands it on as X11 would.
+    ''' </summary>
+    Public Sub Activation(ByVal labs As frmlabs, ByVal active As Boolean)
+        GetType(Form).GetMethod("WndProc", Flags).Invoke(labs, {Message.Create(labs.Handle, &H6, New IntPtr(If(active, 1, 0)), IntPtr.Zero)})
+        Ui.Pump(100)
+    End Sub
+
     ''' <summary>Clicks a lab, then the given button of the View / Load dialog it opens.</summary>
     Public Sub ChooseLab(ByVal labs As frmlabs, ByVal text As String, ByVal dialogbutton As String)
         WhenShown(Of frmviewandloadlab)(Sub(f) CType(f.Controls.Find(dialogbutton, True)(0), Button).PerformClick())
@@ -309,6 +318,29 @@ Public Class LabsWindowTests
                        Activated(labs)
                        Assert.Equal(Color.Black, Node(labs, "User account settings").ForeColor)
                        Assert.Equal(Color.Orange, Node(labs, "Windows 7 features").ForeColor)
+                   Finally
+                       Finish()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub ALabLoadedFromTheDialogRecoloursItsNodeWhenItCloses()
+        Ui.Run(Sub()
+                   TestDb.Fresh()
+                   Try
+                       Dim labs = OpenLabs()
+                       Activation(labs, True)
+                       ' the dialog takes the focus while the labs window is disabled, then loads the lab
+                       WhenShown(Of frmviewandloadlab)(Sub(f)
+                                                           Activation(labs, False)
+                                                           CType(f.Controls.Find("butloadlab", True)(0), Button).PerformClick()
+                                                       End Sub)
+                       ClickNode(labs, "Install memory modules", MouseButtons.Left)
+                       Ui.Pump(200)
+                       Ui.OpenForm(Of frmlabsimulator)().Close()
+                       Activation(labs, True)
+                       Assert.Equal(Color.Orange, Node(labs, "Install memory modules").ForeColor)
                    Finally
                        Finish()
                    End Try
