@@ -1257,15 +1257,16 @@ Public Class frmlabs
         Dim tmplastattemp As String
         Dim nnode As TreeNode
         If lab_ind <> 0 And lab_name <> "" Then
+            ' The node is found by lab_ind, as its state is read: a right-click moves lab_name to
+            ' the clicked lab while lab_ind stays on the loaded one.
+            Dim strlabname As String = Trim(fetch_labname_forlabindex(lab_ind))
             For Each ntreenode1 In trlabexercise.Nodes
                 tmp$ = ntreenode1.Text
                 tmp$ = Trim(tmp$)
                 For Each nnode In ntreenode1.Nodes
                     strsectioname = nnode.Text
                     strsectioname = Trim(strsectioname)
-                    ' The node is found by lab_ind, as its state is read: a right-click moves
-                    ' lab_name to the clicked lab while lab_ind stays on the loaded one.
-                    If strsectioname = Trim(fetch_labname_forlabindex(lab_ind)) Then
+                    If strsectioname = strlabname Then
                         tmplastattemp = check_lab_attempted(lab_ind)
                         If tmplastattemp = "lc" Then
                             nnode.ForeColor = Color.LightGreen
