@@ -33,7 +33,7 @@ Public Class frmflashcard
         ' Only the first matching row is shown; with no row the text stays empty.
         If dr_fetchExpln.HasRows Then
             dr_fetchExpln.Read()
-            txtFlash.Text = dr_fetchExpln.Item(0)
+            txtFlash.Text = Convert.ToString(dr_fetchExpln.Item(0))
         End If
         dr_fetchExpln.Close()
 
@@ -47,7 +47,7 @@ Public Class frmflashcard
         dr_fetchExpln = cmdfetchExpln.ExecuteReader()
         If dr_fetchExpln.HasRows Then
             dr_fetchExpln.Read()
-            txtFlash.Text = dr_fetchExpln.Item(0)
+            txtFlash.Text = Convert.ToString(dr_fetchExpln.Item(0))
         End If
         dr_fetchExpln.Close()
 
