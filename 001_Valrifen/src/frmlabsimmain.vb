@@ -294,6 +294,8 @@ Public Class frmlabsimmain
                     If File.Exists(c) Then
                         File.Delete(c)
                     End If
+                Else
+                    Return False
                 End If
 
                 Dim tpclient_version As String = ""
@@ -303,13 +305,13 @@ Public Class frmlabsimmain
                 client_app = Split(Trim(server_version), ".")
                 server_app = Split(Trim(client_version), ".")
 
-                tpclient_version = Trim(client_app(0)) & Trim(client_app(1)) & Trim(client_app(2))
-                tpserver_version = Trim(server_app(0)) & Trim(server_app(1)) & Trim(server_app(2))
+                tpclient_version = Trim(client_app(0)) & "." & Trim(client_app(1)) & "." & Trim(client_app(2))
+                tpserver_version = Trim(server_app(0)) & "." & Trim(server_app(1)) & "." & Trim(server_app(2))
 
 
                 ''next release
 
-                If tpclient_version > tpserver_version Then
+                If New Version(tpclient_version) > New Version(tpserver_version) Then
                     Return True
                 Else
                     Return False
@@ -337,9 +339,9 @@ Public Class frmlabsimmain
 
         Try
             ' put the http response stream into an System.IO.Stream
-            Dim httpRes As HttpWebResponse = CType(httpReq.GetResponse(), _
+            Using httpRes As HttpWebResponse = CType(httpReq.GetResponse(), _
                 HttpWebResponse)
-            Dim receiveStream As Stream = httpRes.GetResponseStream
+            Using receiveStream As Stream = httpRes.GetResponseStream
 
             ' create a byte array to store the information
             ' being sent from the server
@@ -362,14 +364,18 @@ Public Class frmlabsimmain
             End While
 
             ' write the file
-            Dim fs As New FileStream(newFile, FileMode.OpenOrCreate, FileAccess.Write)
+            Using fs As New FileStream(newFile, FileMode.OpenOrCreate, FileAccess.Write)
             fs.Write(bytes, 0, numBytesRead)
 
             receiveStream.Close()
             fs.Close()
+            End Using
+            End Using
+            End Using
 
             Return True
         Catch ex As Exception
+            MsgBox(ex.Message)
             Return False
         End Try
 
