@@ -538,9 +538,9 @@ irndlop:            Randomize()
         End If
 
     End Sub
-    Private Sub lbldragtype2ans_dragleave(ByVal sender As Object, ByVal e As DragEventArgs)
+    Private Sub lbldragtype2ans_dragleave(ByVal sender As Object, ByVal e As EventArgs)
         Dim lblins As Label = sender
-        If e.Effect = DragDropEffects.None Then
+        If lblins.Tag = 0 Then
             lblins.BackColor = Color.LightGray
         End If
     End Sub
@@ -587,8 +587,8 @@ irndlop:            Randomize()
                 End If
             ElseIf e.Y + lblins.Top >= (panelques.Top + panelques.Height) Then
                 ' While the pointer is at or below the panel's bottom edge, each DragOver moves
-                ' the scroll position down by 2.
-                panelques.VerticalScroll.Value += 2
+                ' the scroll position down by 2, stopping at the maximum.
+                panelques.VerticalScroll.Value = Math.Min(panelques.VerticalScroll.Value + 2, panelques.VerticalScroll.Maximum)
             Else
                 If panelques.VerticalScroll.Value >= 2 Then
                     panelques.VerticalScroll.Value -= 2
