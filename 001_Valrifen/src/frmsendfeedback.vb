@@ -127,18 +127,25 @@ Public Class frmsendfeedback
                 request_content.ContentType = "application/x-www-form-urlencoded"
 
                 stmcontent = request_content.GetRequestStream()
-                stmcontent.Write(sbytesarr, 0, sbytesarr.Length)
-                stmcontent.Close()
+                Try
+                    stmcontent.Write(sbytesarr, 0, sbytesarr.Length)
+                Finally
+                    stmcontent.Close()
+                End Try
 
                 Dim response_content As WebResponse = request_content.GetResponse
-                stmcontent = response_content.GetResponseStream
-                Dim reader_content As StreamReader = New StreamReader(stmcontent)
-                Dim Content As String = reader_content.ReadToEnd()
+                Dim Content As String = ""
+                Try
+                    stmcontent = response_content.GetResponseStream
+                    Dim reader_content As StreamReader = New StreamReader(stmcontent)
+                    Content = reader_content.ReadToEnd()
 
-                reader_content.Close()
-                stmcontent.Close()
+                    reader_content.Close()
+                    stmcontent.Close()
+                Finally
+                    response_content.Close()
+                End Try
                 MsgBox(Content)
-                response_content.Close()
                 ' The form closes only after the reply has been shown. A failed send keeps the
                 ' text for another try.
                 Me.Close()
