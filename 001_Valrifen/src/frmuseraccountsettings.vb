@@ -372,6 +372,7 @@ Public Class frmuseraccountsettings
                 header = header & reader.GetName(i) & ","
                 arrval(i) = reader.GetFieldType(i).ToString
             Next i
+            reader.Close()
 
 
             ' Drops the trailing comma, e.g. "CtlLeft,CtlTop," becomes "CtlLeft,CtlTop".
