@@ -548,7 +548,7 @@ Partial Public Class frmwindows10labs
         If strans <> "NA" Then
             ' Part 2 picks the option on the second BitLocker option screen.
             inds = Split(strans, "#")
-            If UBound(inds) > 0 Then
+            If UBound(inds) > 1 Then
                 Dim strbitind As String = inds(2)
                 If strbitind = "b1" Then
                     rdobitlocker1.Checked = True
