@@ -103,14 +103,12 @@ Public Class frmexnetsim
                         IO.File.Delete(localpath)
                     End If
                 End If
-                Dim v1 As String
-                v1 = ""
                 Dim arrV1, arrV2 As String()
                 arrV1 = Split(Trim(vOnVersion), ".")
                 arrV2 = Split(Trim(vLocVersion), ".")
-                Dim stOnVersion As String = Trim(arrV1(0)) & Trim(arrV1(1)) & Trim(arrV1(2))
-                v1 = Trim(arrV2(0)) & Trim(arrV2(1)) & Trim(arrV2(2))
-                If stOnVersion > v1 Then
+                Dim stOnVersion As New Version(CInt(Trim(arrV1(0))), CInt(Trim(arrV1(1))), CInt(Trim(arrV1(2))))
+                Dim stLocVersion As New Version(CInt(Trim(arrV2(0))), CInt(Trim(arrV2(1))), CInt(Trim(arrV2(2))))
+                If stOnVersion > stLocVersion Then
                     Return True
                 Else
                     Return False
@@ -129,8 +127,9 @@ Public Class frmexnetsim
             System.Net.SecurityProtocolType.Tls12 Or System.Net.SecurityProtocolType.Tls11 Or System.Net.SecurityProtocolType.Tls Or System.Net.SecurityProtocolType.Ssl3
         Dim objWebReq As HttpWebRequest
         objWebReq = HttpWebRequest.Create(filename)
+        Dim objResp As HttpWebResponse = Nothing
+        Dim oHTTPFile As IO.FileStream = Nothing
         Try
-            Dim objResp As HttpWebResponse
             Dim SourceStrm As IO.Stream
             objResp = objWebReq.GetResponse()
             SourceStrm = objResp.GetResponseStream()
@@ -146,13 +145,14 @@ Public Class frmexnetsim
                 lngTotalRead = lngTotalRead + lngActualRead
                 lngLength = lngLength - lngActualRead
             Loop
-            Dim oHTTPFile As New IO.FileStream(newFile, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
+            oHTTPFile = New IO.FileStream(newFile, IO.FileMode.OpenOrCreate, IO.FileAccess.Write)
             oHTTPFile.Write(byteReadBuffr, 0, lngTotalRead)
             SourceStrm.Close()
             oHTTPFile.Close()
             Return True
-        Catch ex As Exception
-            Return False
+        Finally
+            If oHTTPFile IsNot Nothing Then oHTTPFile.Close()
+            If objResp IsNot Nothing Then objResp.Close()
         End Try
     End Function
 
