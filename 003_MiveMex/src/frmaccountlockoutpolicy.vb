@@ -178,6 +178,7 @@ Public Class frmaccountlockoutpolicy
                 stringarr(intctr) = dr1.GetFieldType(intctr).ToString
             Next
             strfields = Microsoft.VisualBasic.Left(strfields, Len(strfields) - 1)
+            dr1.Close()
             intidx = 0
 
             cmd1 = New OleDbCommand("delete * from netdgm_devcoord", con)
@@ -617,7 +618,7 @@ Public Class frmaccountlockoutpolicy
         ' does nothing.
         If lsttext.SelectedItem <> "" Then
             Thread.Sleep(1000)
-            intsublabind = intsublabind + 1
+            intsublabind = 5
             fetch_formsize()
             ControlBox = False
             fetchimage()
