@@ -47,8 +47,8 @@ Public Class frmlockoutthreshold
             strans = re(4)
         End If
         re.Close()
-        ' An answer of "NA" leaves the label at its designer default of 0.
-        If strans = "NA" Then
+        ' An answer of "NA", or no row, leaves the label at its designer default of 0.
+        If strans = "NA" OrElse strans = "" Then
             Exit Sub
         End If
 
