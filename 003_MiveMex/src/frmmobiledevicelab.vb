@@ -212,6 +212,7 @@ Public Class frmmobiledevicelab
             Next
             ' Drops the trailing comma, so "CtlLeft,CtlTop," becomes "CtlLeft,CtlTop".
             strsql = Microsoft.VisualBasic.Left(strsql, Len(strsql) - 1)
+            drfetchcoordinates.Close()
 
             intrcnt = 0
             ' Every row is deleted before any insert. A file that ends early, or that has no
@@ -993,12 +994,12 @@ Public Class frmmobiledevicelab
 
     ''' <summary>
     ''' The whole trimmed correct-answer column is compared here, not split on "#". An empty box
-    ''' skips the comparison and is saved as it is.
+    ''' is compared the same way.
     ''' </summary>
     Private Sub butconnect_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles butconnect.Click
         Dim strcorrectpass As String = functoret_corans()
         strcorrectpass = Trim(strcorrectpass)
-        If txtwifipass.Text <> "" And txtwifipass.Text <> strcorrectpass Then
+        If txtwifipass.Text <> strcorrectpass Then
             MsgBox("Please enter the correct Wi-Fi password")
             txtwifipass.Focus()
             Exit Sub
