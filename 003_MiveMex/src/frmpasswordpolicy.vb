@@ -20,12 +20,15 @@ Public Class frmpasswordpolicy
         cmd = New OleDbCommand("select * from tbl_sim1quesans where qid=? and subqtype='" & "alc" & "'", con)
         cmd.Parameters.AddWithValue("@qid", gintqid)
         dr = cmd.ExecuteReader
-        If dr.HasRows = True Then
-            dr.Read()
-            ' Taken by position from select *, so the fifth column must hold the stored answer.
-            strhide = dr(4)
-        End If
-        dr.Close()
+        Try
+            If dr.HasRows = True Then
+                dr.Read()
+                ' Taken by position from select *, so the fifth column must hold the stored answer.
+                strhide = dr(4)
+            End If
+        Finally
+            dr.Close()
+        End Try
         ' Only the exact lowercase "enabled" selects Enabled; no row or any other value shows
         ' Disabled.
         If strhide = "enabled" Then
