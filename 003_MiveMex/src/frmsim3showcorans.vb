@@ -8,6 +8,7 @@ Public Class frmsim3showcorans
         Dim cmexp As New OleDb.OleDbCommand("select * from tbl_sim1_expfilepath where qid=?", con)
         cmexp.Parameters.AddWithValue("?", gintqid)
         drexp = cmexp.ExecuteReader
+        Try
         While drexp.Read
             strimgname = drexp("coransimage")
             If strimgname <> "NA" Then
@@ -17,7 +18,9 @@ Public Class frmsim3showcorans
                 ReDim Preserve strcoransimagesarr(UBound(strcoransimagesarr) + 1)
             End If
         End While
+        Finally
         drexp.Close()
+        End Try
     End Sub
 
     Private Sub frmsim3showcorans_Load(sender As Object, e As EventArgs) Handles MyBase.Load
@@ -51,7 +54,9 @@ Public Class frmsim3showcorans
 
             Dim img As Image
             Using stream As System.IO.Stream = System.IO.File.OpenRead(strlocpath & "\" & strimgpath)
-                img = Image.FromStream(stream)
+                Using imgtmp As Image = Image.FromStream(stream)
+                    img = New Bitmap(imgtmp)
+                End Using
             End Using
             piccorans.Image = img
 
@@ -97,6 +102,17 @@ Public Class frmsim3showcorans
 
     
     Private Sub frmsim3showcorans_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
+        Timer1.Stop()
+        Dim imgshown As Image = piccorans.Image
+        piccorans.Image = Nothing
+        If imgshown IsNot Nothing AndAlso Not images.Contains(imgshown) Then
+            imgshown.Dispose()
+        End If
+        For Each imgitem As Image In images
+            imgitem.Dispose()
+        Next
+        images.Clear()
+        intind = 0
         If e.CloseReason = CloseReason.UserClosing Then
             Me.TopMost = False
             ' Only a close by the user clears this flag.
