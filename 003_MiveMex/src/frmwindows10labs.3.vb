@@ -66,6 +66,7 @@ Partial Public Class frmwindows10labs
         If IO.File.Exists(strfilepath) Then
             Dim fs As New IO.FileStream(strfilepath, IO.FileMode.Open, IO.FileAccess.Read)
             Dim sr As New IO.StreamReader(fs)
+            Try
             Dim strread As String
             Dim cmdedw As OleDbCommand
             Dim rdred As OleDbDataReader
@@ -92,6 +93,7 @@ Partial Public Class frmwindows10labs
                 strtableindex = strtableindex & rdred.GetName(i) & ","
                 arrftypes(i) = rdred.GetFieldType(i).ToString
             Next
+            rdred.Close()
             ' Drops the trailing comma from the column list, e.g. "a,b,c," becomes "a,b,c".
             strtableindex = Strings.Left(strtableindex, Len(strtableindex) - 1)
             Dim j As Integer = 0
@@ -127,7 +129,9 @@ Partial Public Class frmwindows10labs
                     j = j + 1
                 End If
             End While
+            Finally
             sr.Close()
+            End Try
         End If
     End Sub
 
