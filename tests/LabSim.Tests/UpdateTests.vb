@@ -133,6 +133,23 @@ Public Class UpdateTests
                    End Sub)
         End Using
     End Sub
+
+    <Fact>
+    Public Sub ValrifenTwoDigitVersionIsNewer()
+        ' 10.0.0 is newer than 4.1.0, though its parts joined, "1000", sort before "410" as text.
+        Using server As New StandInServer("10.0.0")
+            Ui.Run(Sub()
+                       TestDb.Fresh()
+                       Dim f As New Valrifen.frmlabsimmain
+                       f.Show()
+                       Ui.Answers.Enqueue("No")
+                       Dim shown = Ui.Messages.Count
+                       CheckForUpdates(f, "mnuhelp").PerformClick()
+                       Assert.Equal({"New version of A+ Labsimulator is available.Do you want to update now?"}, Ui.Messages.Skip(shown))
+                       f.Dispose()
+                   End Sub)
+        End Using
+    End Sub
 End Class
 
 ''' <summary>
