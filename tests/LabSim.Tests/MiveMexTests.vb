@@ -120,6 +120,22 @@ Public Class MiveMexTests
     End Sub
 
     <Fact>
+    Public Sub AlcSearchSuggestionOpensThePolicyScreen()
+        Ui.Run(Sub()
+                   Dim f = Start(101)
+                   Dim search = Ctl(f, "txtsearch")
+                   search.Text = "local"
+                   Raise(search, "OnKeyPress", New KeyPressEventArgs(" "c))
+                   Dim lst = CType(Ctl(f, "lsttext"), ListBox)
+                   lst.SelectedIndex = 0
+                   Raise(lst, "OnClick", EventArgs.Empty)
+                   ' Region alc5 is on the policy screen only; it opens the threshold dialog.
+                   WhenShown(Of frmlockoutthreshold)(Sub(d) CType(Ctl(d, "butcancel"), Button).PerformClick())
+                   Click(f, "alc5")
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub AlcControlPanelThenPasswordPolicyIsStored()
         Ui.Run(Sub()
                    Dim f = Start(102)
@@ -147,6 +163,10 @@ Public Class MiveMexTests
                    Click(f, "wifinet2")
                    Click(f, "wifinet3")
                    Ctl(f, "txtwifipass").Text = "wrongpass"
+                   CType(Ctl(f, "butconnect"), Button).PerformClick()
+                   Assert.Equal("Please enter the correct Wi-Fi password", Ui.Messages.Last())
+                   Assert.Equal("NA", Answer(103))
+                   Ctl(f, "txtwifipass").Text = ""
                    CType(Ctl(f, "butconnect"), Button).PerformClick()
                    Assert.Equal("Please enter the correct Wi-Fi password", Ui.Messages.Last())
                    Assert.Equal("NA", Answer(103))
