@@ -85,6 +85,9 @@ Public Class DragDropLabTests
                        For Each q In qus
                            Drop(lbldragtype2ans(CInt(q.Tag) - 1), q)
                        Next
+                       ' The pointer leaving a filled target keeps its colour.
+                       Raise(lbldragtype2ans(0), "OnDragLeave", EventArgs.Empty)
+                       Assert.Equal(Color.AliceBlue, lbldragtype2ans(0).BackColor)
                        Ctl(Of Button)(f, "butverify").PerformClick()
                        Assert.Equal("Answers are correct", Ui.Messages.Last())
                        Assert.Equal(Color.Black, Node(labs, "Install memory modules").ForeColor)
