@@ -298,20 +298,20 @@ Public Class frmlabsimmain
                     Return False
                 End If
 
-                Dim tpclient_version As String = ""
                 Dim tpserver_version As String = ""
+                Dim tpclient_version As String = ""
 
-                Dim client_app() As String, server_app() As String
-                client_app = Split(Trim(server_version), ".")
-                server_app = Split(Trim(client_version), ".")
+                Dim server_app() As String, client_app() As String
+                server_app = Split(Trim(server_version), ".")
+                client_app = Split(Trim(client_version), ".")
 
-                tpclient_version = Trim(client_app(0)) & "." & Trim(client_app(1)) & "." & Trim(client_app(2))
                 tpserver_version = Trim(server_app(0)) & "." & Trim(server_app(1)) & "." & Trim(server_app(2))
+                tpclient_version = Trim(client_app(0)) & "." & Trim(client_app(1)) & "." & Trim(client_app(2))
 
 
                 ''next release
 
-                If New Version(tpclient_version) > New Version(tpserver_version) Then
+                If New Version(tpserver_version) > New Version(tpclient_version) Then
                     Return True
                 Else
                     Return False
