@@ -715,7 +715,7 @@ Public Class MiveMexTests
                End Sub)
     End Sub
 
-    ' ---- the program's start (issue 2), as a process ----
+    ' ---- the program's start, as a process ----
 
     ''' <summary>True once a window with this title is on the X screen (within 20 s).</summary>
     Private Shared Function WindowShown(ByVal title As String) As Boolean
