@@ -32,7 +32,7 @@
 --   ord 2 labtype    (modsavelabs.vb:945, live: delete_labtype_entries)
 --   ord 5 labbookmark  named destination in the manual (frmlabs.vb:404, dead)
 --   ord 9 lab_reset  (frmlabs.vb:2254, frmviewandloadlab.vb:373, live)
--- labqus and labexpln are also selected by name (frmlabsimulator.3.vb:586: labqus = question
+-- labqus and labexpln are also selected by name (frmlabsimulator.ShowAnswerResetAndVerify.vb:586: labqus = question
 -- text of DTM1 labs, labexpln = explanation, 'NA' = none).
 -- lab_conf_filename sits at ord 4 only to fill the slot (read by name everywhere), with it
 -- there, 10 columns put lab_reset at ord 9 without a spare column (the order in the notes had a
@@ -90,7 +90,7 @@ CREATE TABLE lab_conf (
 -- labcpex_answers: answers of "CP" labs (labsubtype uac/alc/w10 ...).
 -- `select *` ordinals: ord 1 = expected answer, ord 2 = labuseranswers (Modsavelabs.vb:634-635
 -- and :1073, frmuseraccountsettings.vb:51-52/649/676/1486), ord 4 = labsubtype1, the
--- category "locservice"/"cameraaccess" (001 frmwindows10labs.4.vb:15, a copy not built).
+-- category "locservice"/"cameraaccess" (Valrifen's frmwindows10labs.StoredAnswersAndMenus.vb:15, a copy not built).
 -- labsubtype1 is also selected by name (frmuseraccountsettings.vb:1791). 'NA' = no answer.
 CREATE TABLE labcpex_answers (
     labind         INTEGER NOT NULL,
@@ -105,7 +105,7 @@ CREATE TABLE labcpex_answers (
 -- Qid/QID = labex_expln.labind.
 -- ========================================================================================
 
--- tblhtmlfilepath: HTML explanation per lab, frmlabsimulator.2.vb:60 reads ord 1 into a
+-- tblhtmlfilepath: HTML explanation per lab, frmlabsimulator.MatchTypeDragAndDrop.vb:60 reads ord 1 into a
 -- String ('NA' = none).
 CREATE TABLE tblhtmlfilepath (
     Qid          INTEGER NOT NULL,
@@ -149,7 +149,7 @@ CREATE TABLE DragNDrop_ImageType (
     AnsCtlVisible  BOOLEAN NOT NULL DEFAULT 0
 );
 
--- DragNDrop_Imagepath (DTI exhibit): `select imagepath,QName` (frmlabsimulator.4.vb:325).
+-- DragNDrop_Imagepath (DTI exhibit): `select imagepath,QName` (frmlabsimulator.VerifyModeAndImageType.vb:325).
 CREATE TABLE DragNDrop_Imagepath (
     Qid       INTEGER NOT NULL,
     imagepath TEXT    NOT NULL DEFAULT '',
@@ -157,7 +157,7 @@ CREATE TABLE DragNDrop_Imagepath (
 );
 
 -- DragNdropimgcoord (DTI drop slots on the exhibit, in rowid order): read by name
--- (frmlabsimulator.5.vb:17, Ctltype='Label' and CtlVisible=yes).
+-- (frmlabsimulator.ImageOptionsAndHotspot.vb:17, Ctltype='Label' and CtlVisible=yes).
 CREATE TABLE DragNdropimgcoord (
     Qid        INTEGER NOT NULL,
     CtlType    TEXT    NOT NULL DEFAULT 'Label',
@@ -179,8 +179,8 @@ CREATE TABLE DragNDrop_imagematchtype (
 );
 
 -- HsIconCoord (HS: the learners click marker / shown answer). `select *` ordinals:
--- 0 CtlName .. 5 CtlHeight (Modsavelabs.vb:1245-1250), 8 AnsCor (frmlabsimulator.5.vb:459/597).
--- frmlabsimulator.6.vb:582/643 insert without AnsCor, hence its default.
+-- 0 CtlName .. 5 CtlHeight (Modsavelabs.vb:1245-1250), 8 AnsCor (frmlabsimulator.ImageOptionsAndHotspot.vb:459/597).
+-- frmlabsimulator.ImageType1AndExhibit.vb:582/643 insert without AnsCor, hence its default.
 CREATE TABLE HsIconCoord (
     CtlName   TEXT    NOT NULL DEFAULT '',
     CtlType   TEXT    NOT NULL DEFAULT '',
@@ -195,7 +195,7 @@ CREATE TABLE HsIconCoord (
 
 -- HSImgCoord (HS question): 'PictureBox' row = exhibit (CtlPath), 'Panel' row = correct
 -- rectangle whose CtlWidth/CtlHeight hold the RIGHT/BOTTOM edges. Read by name, plus ord 7
--- = CtlPath (frmlabsimulator.5.vb:435), laid out like HsIconCoord without AnsCor.
+-- = CtlPath (frmlabsimulator.ImageOptionsAndHotspot.vb:435), laid out like HsIconCoord without AnsCor.
 CREATE TABLE HSImgCoord (
     CtlName   TEXT    NOT NULL DEFAULT '',
     CtlType   TEXT    NOT NULL DEFAULT '',
@@ -208,7 +208,7 @@ CREATE TABLE HSImgCoord (
 );
 
 -- DragNDrop_Imagetype1qus (DTI1, one row per sub-question). `select *` ordinals:
--- ord 0 = option image file (frmlabsimulator.6.vb:233), ord 4 = SubQID (.6.vb:254),
+-- ord 0 = option image file (frmlabsimulator.ImageType1AndExhibit.vb:233), ord 4 = SubQID (ImageType1AndExhibit.vb:254),
 -- ord 6 = userans (Modsavelabs.vb:888). By name: Qid, SubQID, userans, imgpathoriginal,
 -- Expln (frmflashcard.vb:42, 'NA' = none), Subqus (sub-question text).
 -- frmflashcard.vb:42 filters on "SubId", which is not a column (every other query uses
@@ -224,7 +224,7 @@ CREATE TABLE DragNDrop_Imagetype1qus (
 );
 
 -- DragNDrop_Imagetype1subqus (DTI1 options): ord 0 = image index, ord 1 = image path
--- (frmlabsimulator.6.vb:172/373), filtered by Qid, SubQid, corimage.
+-- (frmlabsimulator.ImageType1AndExhibit.vb:172/373), filtered by Qid, SubQid, corimage.
 CREATE TABLE DragNDrop_Imagetype1subqus (
     ImgInd   INTEGER NOT NULL,
     Imgpath  TEXT    NOT NULL DEFAULT '',
@@ -234,7 +234,7 @@ CREATE TABLE DragNDrop_Imagetype1subqus (
 );
 
 -- DragNDrop_Imagetype1coord (DTI1 target boxes): ord 2 top, ord 3 left, ord 4 RIGHT,
--- ord 5 BOTTOM (frmlabsimulator.6.vb:93-96, 282-296, 339-351).
+-- ord 5 BOTTOM (frmlabsimulator.ImageType1AndExhibit.vb:93-96, 282-296, 339-351).
 CREATE TABLE DragNDrop_Imagetype1coord (
     Qid       INTEGER NOT NULL,
     SubQid    INTEGER NOT NULL DEFAULT 1,
@@ -499,7 +499,7 @@ CREATE TABLE accpoint_macfilter (
 -- By name: CtlType ('Panel' rows are regions), CtlLeft, CtlTop, CtlHeight, CtlWidth, devname.
 -- `select *` ordinals: ord 6 = region name = devname (e.g. frmaccountlockoutpolicy.vb:239,
 -- frmuseraccountsettings.vb:464), ord 7 = screenshot file of the first row
--- (frmwindows10labs.3.vb:23, frmmobiledevicelab.vb:117, frmuseraccountsettings.vb:309).
+-- (frmwindows10labs.ScreensAndClicks.vb:23, frmmobiledevicelab.vb:117, frmuseraccountsettings.vb:309).
 CREATE TABLE netdgm_devcoord (
     CtlName   TEXT NOT NULL DEFAULT '',
     CtlType   TEXT NOT NULL DEFAULT '',
@@ -514,7 +514,7 @@ CREATE TABLE netdgm_devcoord (
 -- tbl_sim1_expfilepath: one row per screen (step) of a sim question. `select *` ordinals:
 -- ord 3 = layout file (relative to the exe folder), ord 4 = form size "width#height"
 -- ('' = default size of the form) (frmaccountlockoutpolicy.vb:104/222, frmmobiledevicelab.vb:262,
--- frmwindows10labs.3.vb:43/145). coransimage by name ('NA' = none, frmsim3showcorans.vb:12).
+-- frmwindows10labs.ScreensAndClicks.vb:43/145). coransimage by name ('NA' = none, frmsim3showcorans.vb:12).
 CREATE TABLE tbl_sim1_expfilepath (
     qid         INTEGER NOT NULL,
     subqtype    TEXT    NOT NULL DEFAULT '',
@@ -526,9 +526,9 @@ CREATE TABLE tbl_sim1_expfilepath (
 
 -- tbl_sim1quesans: answer of a sim question, one row per (qid, subqtype) ('alc', 'mapp', 'w10').
 -- `select *` ordinals: ord 3 = correct answer (frmmobiledevicelab.vb:45/1210,
--- frmwindows10labs.5.vb:638), ord 4 = userans ('NA' = not answered, most reads, e.g.
--- frmaccountlockoutpolicy.vb:297, frmpasswordpolicy.vb:26, frmwindows10labs.5.vb:145),
--- ord 6 = subqtype1 (frmwindows10labs.7.vb:17, .8.vb:595, .9.vb:120, also by name).
+-- frmwindows10labs.PasswordsUacAndRemoteDesktop.vb:638), ord 4 = userans ('NA' = not answered, most reads, e.g.
+-- frmaccountlockoutpolicy.vb:297, frmpasswordpolicy.vb:26, frmwindows10labs.PasswordsUacAndRemoteDesktop.vb:145),
+-- ord 6 = subqtype1 (frmwindows10labs.StoredAnswersAndMenus.vb:17, DrivesOneDriveAndTeams.vb:595, LockScreenUninstallAndAutoUpdate.vb:120, also by name).
 -- subqid and remarks are not used by the code, they only fill ord 1 and ord 5.
 CREATE TABLE tbl_sim1quesans (
     qid       INTEGER NOT NULL,

@@ -2,7 +2,7 @@
 # Stand-in step for the Acrobat Reader installation: registers the PDF viewer stand-in
 # (stubs/AcroPDF, the AxAcroPDF control built into Valrifen-demo.exe) where Valrifen looks for
 # Acrobat Reader, HKLM\Software\Adobe\Acrobat Reader\<numeric version>\InstallPath (default
-# value), read by frmlabsimmain.vb and frmlabsimulator.5.vb. It writes Mono's registry files
+# value), read by frmlabsimmain.vb and frmlabsimulator.ImageOptionsAndHotspot.vb. It writes Mono's registry files
 # directly: Mono keeps HKLM in /etc/mono/registry/LocalMachine, one folder per key (names in
 # lower case) with the key's values in values.xml. Run as root (it writes under /etc).
 set -euo pipefail
