@@ -1,9 +1,9 @@
 -- labsim.sql: schema (and base seed) of labsim.mdb.
 -- The OleDb stand-in (stubs/OleDb) runs this plain SQLite script once, to create the
--- database file when it is absent. Both programs use the database: MiveMex (002/003) and
--- Valrifen (001).
+-- database file when it is absent. Both programs use the database: MiveMex and
+-- Valrifen.
 --
--- Line references (file.vb:N) are to the first commit (da75aee).
+-- Line references (file.vb:N) are to the first commit (da75aee), by today's file names.
 --
 -- Rules followed here:
 -- * Column ORDER matters: much code reads `select *` by ordinal. Ordinals are 0-based and
