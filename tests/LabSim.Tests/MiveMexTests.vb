@@ -129,8 +129,7 @@ Public Class MiveMexTests
                    Dim lst = CType(Ctl(f, "lsttext"), ListBox)
                    lst.SelectedIndex = 0
                    Raise(lst, "OnClick", EventArgs.Empty)
-                   ' Region alc5 is on the policy screen only; it opens the threshold dialog.
-                   WhenShown(Of frmlockoutthreshold)(Sub(d) CType(Ctl(d, "butcancel"), Button).PerformClick())
+                   ' Region alc5 (the threshold) is on the policy screen only.
                    Click(f, "alc5")
                End Sub)
     End Sub
