@@ -111,8 +111,6 @@ Public Class frmsim3showcorans
         For Each imgitem As Image In images
             imgitem.Dispose()
         Next
-        images.Clear()
-        intind = 0
         If e.CloseReason = CloseReason.UserClosing Then
             Me.TopMost = False
             ' Only a close by the user clears this flag.
