@@ -154,7 +154,8 @@ Public Class frmconsole
         Dim lendevname As Integer = 0
         lineprompt = devicename & prompt
 
-        strq = Split(txtconsole.Text, vbCrLf)
+        ' Under Mono the Enter key adds a bare line feed, not vbCrLf, so lines are split on either.
+        strq = Split(Replace(txtconsole.Text, vbCrLf, vbLf), vbLf)
 
         x = Len(strq(y))
         l = UBound(strq)
@@ -167,7 +168,7 @@ Public Class frmconsole
                 query_rec = ""
             End If
 
-        ElseIf Strings.Left(strq(l - 1), lendevname) = devicename Then
+        ElseIf l > 0 AndAlso Strings.Left(strq(l - 1), lendevname) = devicename Then
             lenofcommand = Len(strq(l - 1)) - Len(devicename) - Len(prompt)
             If InStr(strq(UBound(strq) - 1), lineprompt) <> 0 Then
                 query_rec = Strings.Right(strq(UBound(strq) - 1), lenofcommand)

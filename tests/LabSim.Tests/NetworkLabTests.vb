@@ -126,12 +126,16 @@ Public Class NetworkLabTests
                    Assert.Equal(vbCrLf & vbCrLf & "PC1:", Enter(console, "ip default-gateway 192.168.1.1"))
                    Assert.Contains("command not found", Enter(console, "ip address 192.168.1.10"))
                    Assert.Contains("Invalid IP address", Enter(console, "ip address 192.168.1.300 255.255.255.0"))
-                   Dim ipconfig = Enter(console, "ipconfig /all")
+                   ' Under Mono the Enter key leaves a bare line feed after the prompt, so a typed command stands before it.
+                   Dim ipconfig = Enter(console, "ipconfig /all" & vbLf)
                    Assert.Contains("IPv4 Address ..................: 192.168.1.10", ipconfig)
                    Assert.Contains("Default Gateway ...............: 192.168.1.1", ipconfig)
                    Assert.Contains("DHCP Server ...................: 192.168.1.5", ipconfig)
                    Assert.Contains("Success rate is 100 percent", Enter(console, "ping 192.168.1.5"))
                    Assert.Contains("Destination unreachable", Enter(console, "ping 10.0.0.5"))
+                   ' Enter in a console the learner has emptied.
+                   Ctl(Of TextBox)(console, "txtconsole").Text = ""
+                   Assert.Contains("command not found", Enter(console, ""))
                    Ui.CloseAll()
                End Sub)
     End Sub
