@@ -86,7 +86,7 @@ Partial Public Class frmlabsimulator
             ' same order is reused every time the question is shown.
             Select Case IIf(IsDBNull(objrs3.Item("AnsRnd")), 0, objrs3.Item("AnsRnd"))
                 Case 0
-                    For conttypeiter = 0 To maxval - 1
+                    For conttypeiter = 0 To maxval - minval
 Recheck:
                         Randomize()
                         ' Rnd returns a value in [0, 1), so this draws an integer from minval to
@@ -96,7 +96,7 @@ Recheck:
                         ' A draw already stored in arr is rejected and redrawn, so each AnsSrNo
                         ' gets a distinct AnsRnd. Unfilled slots of arr hold 0, which never
                         ' matches a draw of 1 or more.
-                        For i_loop = 0 To maxval - 1
+                        For i_loop = 0 To maxval - minval
                             If myvar1 = arr(i_loop) Then
                                 GoTo Recheck
                             End If
@@ -106,9 +106,9 @@ Recheck:
                             cmd3 = New OleDbCommand("Update DragNDrop_ImageType set AnsRnd =? where QID=? and AnsSrNo=? and AnsCtlVisible=yes", con)
                             cmd3.Parameters.AddWithValue("?", arr(conttypeiter))
                             cmd3.Parameters.AddWithValue("?", lab_ind)
-                            ' This treats the AnsSrNo values as running 1 to maxval with no gaps;
-                            ' slot n of the shuffle is written to AnsSrNo n + 1.
-                            cmd3.Parameters.AddWithValue("?", conttypeiter + 1)
+                            ' This treats the AnsSrNo values as running minval to maxval with no
+                            ' gaps; slot n of the shuffle is written to AnsSrNo n + minval.
+                            cmd3.Parameters.AddWithValue("?", conttypeiter + minval)
                             cmd3.ExecuteNonQuery()
                         Catch ex As Exception
                             MsgBox("Error in opening the recorset objct")
@@ -159,12 +159,11 @@ Recheck:
     End Sub
 
     Private Sub create_labelforansoption()
-        ' Only indices 0 to 11 are filled below; index 12 stays Nothing, and setthelocation
-        ' touches only 0 to 11.
+        ' Indices 0 to 12 are filled, one label for each of the 13 options the shuffle holds.
         ReDim lbldragansopt(12)
         Dim i As Integer
         i = 0
-        For i = 0 To 11
+        For i = 0 To 12
             lbldragansopt(i) = New Label
             lbldragansopt(i).Name = "lbldragtype1ansoption" & i + 1
             lbldragansopt(i).Visible = False
@@ -200,7 +199,7 @@ Recheck:
         Dim i As Integer
         iniLeft = 23
         iniTop = 12
-        For i = 0 To 11
+        For i = 0 To 12
             If i = 0 Then
                 lbldragansopt(i).Left = iniLeft
                 lbldragansopt(i).Top = iniTop

@@ -92,7 +92,7 @@ Partial Public Class frmlabsimulator
             ' Once numbers are written, the same order is reused every time the question opens.
             If IIf(IsDBNull(resrandom.Item("AnsRand")), 0, resrandom.Item("AnsRand")) = 0 Then
 
-                For fgcnt = 0 To maxsrno - 1
+                For fgcnt = 0 To maxsrno - minsrno
 
 ' Draw again until the number is not already in tmparr. tmparr starts at all zeros, so only
 ' numbers already assigned in this pass are rejected.
@@ -100,7 +100,7 @@ irndlop:            Randomize()
                     ' This picks an integer from minsrno to maxsrno inclusive. With min 1 and max
                     ' 4 it is Int(4 * Rnd() + 1), giving 1, 2, 3 or 4.
                     tmpans = Int(((maxsrno - minsrno) + 1) * Rnd() + minsrno)
-                    For k = 0 To maxsrno - 1
+                    For k = 0 To maxsrno - minsrno
                         If tmpans = tmparr(k) Then
                             GoTo irndlop
                         End If
@@ -110,9 +110,9 @@ irndlop:            Randomize()
                         cmdrand = New OleDbCommand("Update DragNDrop_matchtype set AnsRand =? where QID=? and AnsSrno=? and Quesctlvisible=yes", con)
                         cmdrand.Parameters.AddWithValue("?", CInt(tmparr(fgcnt)))
                         cmdrand.Parameters.AddWithValue("?", lab_ind)
-                        ' Row fgcnt + 1 is updated, so serial numbers are expected to run 1, 2,
-                        ' 3... up to maxsrno with no gaps.
-                        cmdrand.Parameters.AddWithValue("?", fgcnt + 1)
+                        ' Row fgcnt + minsrno is updated, so serial numbers are expected to run
+                        ' from minsrno up to maxsrno with no gaps.
+                        cmdrand.Parameters.AddWithValue("?", fgcnt + minsrno)
                         cmdrand.ExecuteNonQuery()
                     Catch ex As Exception
                         MsgBox("Error in opening the recorset objct", MsgBoxStyle.OkOnly)

@@ -221,6 +221,28 @@ Public Class DragDropLabTests
     End Sub
 
     <Fact>
+    Public Sub DragLabsShuffleOptionsNumberedFromAboveOneAndShowThirteen()
+        Ui.Run(Sub()
+                   TestDb.Fresh()
+                   TestDb.Scalar("update DragNDrop_matchtype set Quesctlvisible=0 where QID=1 and AnsSrno=1")
+                   TestDb.Scalar("update DragNDrop_ImageType set AnsCtlVisible=0 where QID=3 and AnsSrNo=1")
+                   Dim f = OpenLab(1, "DTM")
+                   Assert.Equal(2, Field(Of Label())(f, "lbldragtype2qus").Count(Function(l) l IsNot Nothing AndAlso l.Visible))
+                   f.Close()
+                   f = OpenLab(3, "DTI")
+                   Assert.Equal({"Battery", "Optical drive", "Touchpad"}, Field(Of Label())(f, "lbldragansopt").Where(Function(l) l IsNot Nothing AndAlso l.Visible).Select(Function(l) l.Text).OrderBy(Function(s) s))
+                   f.Close()
+                   TestDb.Fresh()
+                   For n = 5 To 13
+                       TestDb.Scalar("insert into DragNDrop_ImageType (QID, AnsSrNo, Answer, AnsCtlVisible) values (3, " & n & ", 'Option " & n & "', 1)")
+                   Next
+                   f = OpenLab(3, "DTI")
+                   Assert.Equal(13, Field(Of Label())(f, "lbldragansopt").Count(Function(l) l IsNot Nothing AndAlso l.Visible))
+                   f.Close()
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub DtiWrongAnswerVerifiedShowsTheCorrectCopy()
         Ui.Run(Sub()
                    TestDb.Fresh()
