@@ -990,7 +990,8 @@ Module Modsavelabs
                 cmd = New OleDb.OleDbCommand("update DragNDrop_imagematchtype set AnsSel='NA' where qid=" & intlabind, con)
                 cmd.ExecuteNonQuery()
             Case "w7"
-                cmd = New OleDb.OleDbCommand("update waptypeques set userans='UA'", con)
+                cmd = New OleDb.OleDbCommand("update waptypeques set userans='UA' where labind=?", con)
+                cmd.Parameters.AddWithValue("?", intlabind)
                 cmd.ExecuteNonQuery()
             Case "WAP", "WAP1", "WAP2"
 

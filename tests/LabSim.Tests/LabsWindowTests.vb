@@ -305,6 +305,26 @@ Public Class LabsWindowTests
     End Sub
 
     <Fact>
+    Public Sub ResettingAWindows7LabClearsItsOwnAnswerOnly()
+        Ui.Run(Sub()
+                   TestDb.Fresh()
+                   Try
+                       SeedStates()
+                       Dim labs = OpenLabs()
+                       ' Answers as two loaded Windows 7 labs hold them (the window's Load clears them all).
+                       Scalar("update waptypeques set userans='Generic PnP Monitor' where labind=11")
+                       Scalar("insert into waptypeques (labind, devname, devtype, devvalue, devfldtype, userans) values (99, 'igdkmd64.sys', 'w7', 'Intel(R) HD Graphics', 'device', 'Intel(R) HD Graphics')")
+                       Ui.Answers.Enqueue("Yes")
+                       PopupItem(labs, "Windows 7 features", "mnuresetlabs")
+                       Assert.Equal("UA", Scalar("select userans from waptypeques where labind=11"))
+                       Assert.Equal("Intel(R) HD Graphics", Scalar("select userans from waptypeques where labind=99"))
+                   Finally
+                       Finish()
+                   End Try
+               End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ARightClickedLabKeepsItsOwnStateWhenTheLabsWindowIsActivated()
         Ui.Run(Sub()
                    TestDb.Fresh()
