@@ -639,10 +639,10 @@ Partial Public Class frmwindows10labs
 
         If labsubtype = "mtcreateteam" Or labsubtype = "mtjointeam" Then
             ' For these subtypes the button is enabled whenever the username box is non-empty, and
-            ' that includes while the placeholder is showing.
+            ' that includes while the placeholder is showing; an emptied box disables it.
             If txtusername.Text <> "" Then
                 butok.Enabled = True
-            ElseIf txtusername.Text <> "Sign-in address" Then
+            ElseIf txtusername.Text = "Sign-in address" Then
                 butok.Enabled = True
             Else
                 butok.Enabled = False

@@ -444,6 +444,8 @@ Public Class MiveMexTests
     ''' <summary>Signs in to Teams on question qid (create or join), up to the screen after the password.</summary>
     Private Shared Function TeamsSignIn(ByVal qid As Integer) As Form
         Dim f = Start(qid)
+        Ctl(f, "txtusername").Text = ""
+        Assert.False(Ctl(f, "butok").Enabled)
         Ctl(f, "txtusername").Text = "user@outlook.com"
         CType(Ctl(f, "butok"), Button).PerformClick()
         Ctl(f, "txtpassword").Text = "Teams@123"
