@@ -642,8 +642,6 @@ Partial Public Class frmwindows10labs
             ' that includes while the placeholder is showing; an emptied box disables it.
             If txtusername.Text <> "" Then
                 butok.Enabled = True
-            ElseIf txtusername.Text = "Sign-in address" Then
-                butok.Enabled = True
             Else
                 butok.Enabled = False
             End If

@@ -311,7 +311,7 @@ Public Class LabsWindowTests
                    Try
                        SeedStates()
                        Dim labs = OpenLabs()
-                       ' Answers as two loaded Windows 7 labs hold them (the window's Load clears them all).
+                       ' Answers as two loaded Windows 7 labs hold them (the labs window's Load clears them all).
                        Scalar("update waptypeques set userans='Generic PnP Monitor' where labind=11")
                        Scalar("insert into waptypeques (labind, devname, devtype, devvalue, devfldtype, userans) values (99, 'igdkmd64.sys', 'w7', 'Intel(R) HD Graphics', 'device', 'Intel(R) HD Graphics')")
                        Ui.Answers.Enqueue("Yes")
